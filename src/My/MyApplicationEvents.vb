@@ -1,0 +1,8 @@
+Namespace My
+
+    Partial Friend Class MyApplication
+
+
+    End Class
+
+End Namespace

@@ -1,0 +1,8 @@
+Imports officeCore = Microsoft.Office.Core
+
+''' <summary>
+''' Declares no overrides, so all behaviour comes from clsWordQuest.
+''' </summary>
+Public Class Q1_10
+    Inherits clsWordQuest
+End Class
