@@ -7,7 +7,7 @@ Option Explicit On
 Public Class clsVALVITIXUtil
 	Friend Declare Function VALVITIXUtilWdIsPP Lib "VALVITIXUtil" (ByVal hwnd As IntPtr) As Integer
 	Friend Declare Function VALVITIXUtilXlIsPP Lib "VALVITIXUtil" (ByRef hwnd As IntPtr) As Integer
-	Friend Declare Function VALVITIXUtilIsCDROMInsert Lib "VALVITIXUtil" (ByVal lpRootPathName As String, ByVal lpVolumeName As String) As Integer
+	Friend Declare Function VALVITIXUtilIsCDROMInsert Lib "VALVITIXUtil" (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpRootPathName As String, ByVal lpVolumeName As String) As Integer
 	Friend Declare Function VALVITIXUtilIsOtherAppRun Lib "VALVITIXUtil" () As Integer
 	Friend Declare Function VALVITIXUtilGetScreenSize Lib "VALVITIXUtil" (ByRef lpCX As Integer, ByRef lpCY As Integer) As Integer
 	''' <summary>

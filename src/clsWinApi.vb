@@ -308,8 +308,8 @@ Public Class clsWinApi
     ''' 関数が失敗すると: NULL が返ります． </returns>
     <DllImport("user32.dll", SetLastError:=True)> _
     Friend Shared Function FindWindow(
-      <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpClassName As String,
-      <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpWindowName As String
+      ByVal lpClassName As String,
+      ByVal lpWindowName As String
       ) As IntPtr
     End Function
 
@@ -328,8 +328,8 @@ Public Class clsWinApi
     Friend Shared Function FindWindowEx(
            hWnd1 As IntPtr,
            hWnd2 As IntPtr,
-            <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpsz1 As String,
-           <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpsz2 As String
+            ByVal lpsz1 As String,
+           ByVal lpsz2 As String
       ) As IntPtr
     End Function
 

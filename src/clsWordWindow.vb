@@ -77,6 +77,26 @@ Public Class clsWordWindow
         Return opened
     End Function
 
+    ''' <summary>
+    ''' Closes the trainee's documents without saving. Each close is let through _Closing.
+    ''' </summary>
+    Public Overrides Function CloseFile() As Boolean
+        Try
+            For i As Integer = _Word.Documents.Count To 1 Step -1
+                Me._CanClose = True
+                _Word.Documents.Item(i).Close(Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
+            Next
+        Catch ex As Exception
+            Return False
+        Finally
+            Me._CanClose = False
+        End Try
+        Return True
+    End Function
+    Protected Overrides Sub _AddClosingHandler()
+        AddHandler _Word.DocumentBeforeClose, AddressOf _Closing
+    End Sub
+
     Private Sub _EndMacro()
     End Sub
     Protected Overrides Sub _EscapePropertiesBeforeOpen()

@@ -355,6 +355,93 @@ Public Class velrovikExam
     End Sub
 
     '================================================================================
+    '= 試験フォームの開始
+    '--------------------------------------------------------------------------------
+    ''' <summary>
+    ''' Builds the queue of questions still to answer: from the backup when the exam is resumed,
+    ''' otherwise from the exam's list (in review mode only the questions of that review).
+    ''' </summary>
+    Private Sub velrovikExam_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim exam As clsExam = _StartMenu.Exam
+        Dim isResume As Boolean = clsBackup.IsExist
+
+        _QuestContainerList.Clear()
+        _SkipQty = 0
+        If isResume Then
+            Dim backup As New clsBackup
+            Me.ReviewMode = backup.ReadBackupReviewModeXml()
+            _QuestContainerList = backup.ReadBackupContainerListXml(exam)
+            For Each container As clsExamQuestContainer In _QuestContainerList
+                If container.IsSkip Then _SkipQty += 1
+            Next
+        End If
+
+        _QuestQty = 0
+        For i As Integer = 0 To exam.QuestList.Count - 1
+            If _IsReviewQuest(exam.QuestList(i)) Then
+                _QuestQty += 1
+                If Not isResume Then
+                    Dim container As New clsExamQuestContainer
+                    container.QuestIndex = _QuestQty - 1
+                    container.ExamQuest = exam.QuestList(i)
+                    _QuestContainerList.Add(container)
+                End If
+            End If
+        Next
+        If Not isResume AndAlso Not IsReview Then
+            exam.StartDate = Now
+        End If
+
+        '画面下部に配置し、その上をOFFICEの領域とする
+        Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
+        Me.SetBounds(area.Left, area.Bottom - Me.Height, area.Width, Me.Height)
+        _OfcApp.DefRect = New Rectangle(area.Left, area.Top, area.Width, Me.Top - area.Top)
+
+        '試験時間 (試験は50分のカウントダウン、振り返りはカウントアップ)
+        _IsTimeOutChecked = False
+        _ExamTime = New clsExamTimer(IsReview)
+        _ExamTime.Start()
+        If IsReview Then
+            _ExamTime.UseTime = exam.ReviewTime
+        Else
+            _ExamTime.UseTime = exam.ExamTime
+        End If
+        Me.lblTime.Text = _ExamTime.GetTimeString
+        Me.pnlTime.Visible = Not exam.NoUseTimeCount
+
+        Me.pbpResult.Visible = exam.UseResult
+        Me.pbpAnswer.Visible = exam.UseAnswer
+
+        _QuestStart()
+        _RefreshButton()
+
+        Me.timExamCount.Enabled = True
+        Me.timOfficeSize.Enabled = True
+    End Sub
+
+    Private Function _IsReviewQuest(ByVal quest As clsExamQuest) As Boolean
+        Select Case ReviewMode
+            Case ReviewModes.Miss
+                Return Not quest.IsAllRight
+            Case ReviewModes.CheckOn
+                Return quest.Check
+            Case ReviewModes.BookMark
+                Return quest.BookMark
+        End Select
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Keeps the office windows tracked and at DefRect while a question runs.
+    ''' </summary>
+    Private Sub timOfficeSize_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        If _QuestContainerList.Count = 0 Then Return
+        _OfcApp.RefreshWindowHandleList()
+        _OfcApp.FixWindowSize()
+        _NowQuest.Result.TimerTick()
+    End Sub
+
+    '================================================================================
     '= タイマーイベント
     '--------------------------------------------------------------------------------
     Private Sub timExamCount_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timExamCount.Tick

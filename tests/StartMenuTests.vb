@@ -1,0 +1,58 @@
+Imports Word = Microsoft.Office.Interop.Word
+
+''' <summary>
+''' The start checks that run behind the disc check, and the start menu's round choice and Start.
+''' </summary>
+Public Class StartMenuTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Reset()
+        clsBackup.DeleteBackupXml()
+    End Sub
+
+    <Fact>
+    Public Sub DiscCheckRefusesWithoutTheDisc()
+        Dim res As Object = Ui.CallPrivate(GetType(clsVALVITIXUtil), "VALVITIXUtilIsCDROMInsert", Nothing, clsMos.CdRomVolumeLabel)
+        Assert.Equal(0, CInt(res))
+    End Sub
+
+    <Fact>
+    Public Sub ScreenChecksPassHere()
+        Dim dpi As clsCommon.Dpi = clsCommon.GetDpi()
+        Assert.Equal(CSng(clsMosBase.RequirementDpi), dpi.x)
+        Assert.Equal(CSng(clsMosBase.RequirementDpi), dpi.y)
+        Assert.Equal(1, CInt(Ui.CallPrivate(GetType(clsVALVITIXUtil), "VALVITIXUtilIsOtherAppRun")))
+    End Sub
+
+    <Fact>
+    Public Sub StartWithoutRoundSaysSo()
+        Ui.Run(Sub()
+                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+                   Ui.CallPrivate(menu, "pbpStartOff_Click", menu, EventArgs.Empty)
+               End Sub)
+        Assert.Equal({"試験回を選択してください。"}, Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub PickedRoundStartsTheExamInWord()
+        Ui.Run(Sub()
+                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+                   Assert.True(menu.StudyFolder.Open())
+                   Dim button As ucPictureCheckboxPanel = CType(Ui.GetPrivate(menu, "pcpExam02"), ucPictureCheckboxPanel)
+                   button.Checked = True
+                   Ui.CallPrivate(menu, "pcpExam_MouseUp", button, Nothing)
+                   Assert.Equal(2S, CShort(Ui.GetPrivate(menu, "_ExamNo")))
+
+                   Ui.CallPrivate(menu, "pbpStart_Click", menu, EventArgs.Empty)
+
+                   Dim exam As velrovikExam = Ui.DefaultForm(Of velrovikExam)()
+                   Assert.True(exam.Visible)
+                   Assert.Equal(25, menu.Exam.QuestList.Count)
+                   Dim ofc As clsWordWindow = CType(Ui.GetPrivate(exam, "_OfcApp"), clsWordWindow)
+                   Assert.Equal("2-01.docx", ofc.App.ActiveDocument.Name)
+                   ofc.CloseOffice()
+                   menu.StudyFolder.Close()
+               End Sub)
+    End Sub
+End Class
