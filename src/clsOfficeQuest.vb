@@ -9,7 +9,7 @@ Public MustInherit Class clsOfficeQuest
     Protected _ExamForm As Form
     Protected _OfficeWindow As clsOfficeWindow
     Protected _StudyFolderPath As String = ""
-    Protected _Quest As clsExamQuest
+    Protected _ExamQuest As clsExamQuest
     Protected _IsReview As Boolean
 
     Private Shared ReadOnly _ClipSearchKey As String = "Software\Microsoft\Office\14.0\Common\ClipArt"
@@ -18,7 +18,7 @@ Public MustInherit Class clsOfficeQuest
         _ExamForm = examForm
         _OfficeWindow = officeWindow
         _StudyFolderPath = studyFolderPath
-        _Quest = quest
+        _ExamQuest = quest
         _IsReview = isReview
     End Sub
 
@@ -36,7 +36,7 @@ Public MustInherit Class clsOfficeQuest
     ''' </summary>
     Public ReadOnly Property StudyWorkFolderName() As String
         Get
-            Return String.Format("{0}-{1:00}", _Quest.ExamNo, _Quest.QuestNo)
+            Return String.Format("{0}-{1:00}", _ExamQuest.ExamNo, _ExamQuest.QuestNo)
         End Get
     End Property
 
@@ -69,10 +69,10 @@ Public MustInherit Class clsOfficeQuest
     ''' </summary>
     Public Sub SetMark(ByVal isTimeOut As Boolean)
         If Not _IsReview Then
-            _Quest.IsTimeOut = isTimeOut
+            _ExamQuest.IsTimeOut = isTimeOut
         End If
 
-        For i As Integer = 0 To _Quest.CaseList.Count - 1
+        For i As Integer = 0 To _ExamQuest.CaseList.Count - 1
             Dim isRight As Boolean = False
             Try
                 Select Case i
@@ -88,9 +88,9 @@ Public MustInherit Class clsOfficeQuest
             End Try
 
             If _IsReview Then
-                _Quest.CaseList(i).ReviewResult = clsResult.CResult(isRight)
+                _ExamQuest.CaseList(i).ReviewResult = clsResult.CResult(isRight)
             Else
-                _Quest.CaseList(i).Result = clsResult.CResult(isRight)
+                _ExamQuest.CaseList(i).Result = clsResult.CResult(isRight)
             End If
         Next
     End Sub
@@ -99,7 +99,7 @@ Public MustInherit Class clsOfficeQuest
     ''' Word's text ends paragraphs with CR and cells with CR and BEL, and separates table-of-contents
     ''' entries with tabs: these are dropped or read as spaces before comparing.
     ''' </summary>
-    Private Shared Function _NormalizeStr(ByVal value As String) As String
+    Public Shared Function TrimStr(ByVal value As String) As String
         If IsNothing(value) Then
             Return ""
         End If
@@ -111,15 +111,15 @@ Public MustInherit Class clsOfficeQuest
     End Function
 
     Public Shared Function CompStr(ByVal value As String, ByVal target As String) As Boolean
-        Return _NormalizeStr(value) = _NormalizeStr(target)
+        Return TrimStr(value) = TrimStr(target)
     End Function
 
     Public Shared Function BeginWith(ByVal value As String, ByVal target As String) As Boolean
-        Return _NormalizeStr(value).StartsWith(_NormalizeStr(target), StringComparison.Ordinal)
+        Return TrimStr(value).StartsWith(TrimStr(target), StringComparison.Ordinal)
     End Function
 
     Public Shared Function IsInnerStr(ByVal value As String, ByVal target As String) As Boolean
-        Return _NormalizeStr(value).IndexOf(_NormalizeStr(target), StringComparison.Ordinal) >= 0
+        Return TrimStr(value).IndexOf(TrimStr(target), StringComparison.Ordinal) >= 0
     End Function
 
     ''' <summary>

@@ -15,6 +15,12 @@ Public Class clsWordQuest
         End Get
     End Property
 
+    Protected ReadOnly Property App() As Word.Application
+        Get
+            Return _Word.App
+        End Get
+    End Property
+
     ''' <summary>
     ''' A case with no check of its own is not read from Word's state and counts as done.
     ''' </summary>

@@ -13,6 +13,8 @@ Public Module Ui
     Private ReadOnly _Answers As New Queue(Of DialogResult)
     ''' <summary>The texts of the message boxes the program showed, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>The name typed into the print dialog's name box.</summary>
+    Public NameToType As String = "試験 太郎"
 
     Private Sub _Start()
         If _Marshal IsNot Nothing Then Return
@@ -64,6 +66,9 @@ Public Module Ui
                     If _Answers.Count > 0 Then r = _Answers.Dequeue()
                 End SyncLock
                 f.DialogResult = r
+            ElseIf f.Modal AndAlso f.Visible AndAlso TypeOf f Is dlgInputName Then
+                f.Controls.Find("tbxName", True)(0).Text = NameToType
+                f.DialogResult = DialogResult.Yes
             End If
         Next
     End Sub
