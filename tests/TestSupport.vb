@@ -141,3 +141,61 @@ Public Module Ui
         Throw New MissingMemberException(name)
     End Sub
 End Module
+
+''' <summary>
+''' Runs one question of a round against Word's stand-in the way the exam screen does
+''' (_QuestStart and _QuestEnd), for the marking tests.
+''' </summary>
+Public Class QuestBench
+    Implements IDisposable
+
+    Public ReadOnly Exam As New clsExam
+    Public ReadOnly Word As New clsWordWindow
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "mos2010-quest-" & Guid.NewGuid().ToString("N"))
+    Public Quest As clsExamQuest
+
+    Public Sub New(ByVal round As Short)
+        Assert.True(Exam.SetQuest(round))
+        Directory.CreateDirectory(Folder)
+        Word.DefRect = New Drawing.Rectangle(0, 0, 1024, 600)
+    End Sub
+
+    ''' <summary>Starts question questNo: its hooks, Word and its file. Returns the active document, if any.</summary>
+    Public Function Open(ByVal questNo As Integer, Optional ByVal isReview As Boolean = False) As Microsoft.Office.Interop.Word.Document
+        Quest = Exam.QuestList(questNo - 1)
+        Quest.Result.Initialize(Nothing, Word, Folder, Quest, isReview)
+        If Quest.FileName IsNot Nothing Then
+            File.Copy(clsMosBase.GetExamFilePath(Quest.ExamNo, Quest.FileName), Path.Combine(Folder, Quest.FileName), True)
+        End If
+        clsCommon.CopyDirectory(clsMosBase.GetExamFilePath(Quest.ExamNo, Quest.Result.StudyWorkFolderName), Quest.Result.StudyWorkFolderPath)
+        Quest.Result.BeforeOpen()
+        If Word.Hwnd = IntPtr.Zero Then Assert.True(Word.OpenOffice(Folder))
+        Quest.Result.AfterOpen()
+        If Quest.FileName IsNot Nothing Then Assert.True(Word.OpenFile(Path.Combine(Folder, Quest.FileName)))
+        Quest.Result.AfterLoad()
+        Return If(Word.App.Documents.Count > 0, Word.App.ActiveDocument, Nothing)
+    End Function
+
+    ''' <summary>Marks the question (SetMark) and returns each case's result.</summary>
+    Public Function Mark(Optional ByVal isTimeOut As Boolean = False) As clsResult.ResultTypes()
+        Quest.Result.SetMark(isTimeOut)
+        Return Quest.CaseList.Select(Function(c) c.Result).ToArray()
+    End Function
+
+    ''' <summary>Ends the question: its closing hooks and the file's close.</summary>
+    Public Sub Close()
+        Quest.Result.BeforeClose()
+        Word.CloseFile()
+        Quest.Result.AfterClose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Word.CloseOffice()
+        Directory.Delete(Folder, True)
+    End Sub
+
+    ''' <summary>Every case Right, as many as the question has.</summary>
+    Public Function AllRight() As clsResult.ResultTypes()
+        Return Quest.CaseList.Select(Function(c) clsResult.ResultTypes.Right).ToArray()
+    End Function
+End Class
