@@ -18,24 +18,24 @@ Public Class Q5_25
                 ' Indents are in points and compared exactly, so a value off by any fraction
                 ' fails. A negative first-line indent with a matching positive left indent forms
                 ' the hanging indent.
-                res.AddResult(.Item(12).FirstLineIndent = -120.45)
-                res.AddResult(.Item(12).LeftIndent = 120.45)
+                res.AddResult(.Item(12).FirstLineIndent = -120.45F)
+                res.AddResult(.Item(12).LeftIndent = 120.45F)
                 res.AddResult(.Item(14).CharacterUnitFirstLineIndent = -10)
-                res.AddResult(.Item(14).FirstLineIndent = -120.45)
-                res.AddResult(.Item(14).LeftIndent = 120.45)
+                res.AddResult(.Item(14).FirstLineIndent = -120.45F)
+                res.AddResult(.Item(14).LeftIndent = 120.45F)
 
                 '解除されていること
                 res.AddResult(Not (.Item(11).CharacterUnitFirstLineIndent = -10))
                 ' Each value is tested on its own, so paragraph 11, 13 or 15 fails if even one of
                 ' the three hanging-indent values is still present.
-                res.AddResult(Not (.Item(11).FirstLineIndent = -120.45))
-                res.AddResult(Not (.Item(11).LeftIndent = 120.45))
+                res.AddResult(Not (.Item(11).FirstLineIndent = -120.45F))
+                res.AddResult(Not (.Item(11).LeftIndent = 120.45F))
                 res.AddResult(Not (.Item(13).CharacterUnitFirstLineIndent = -10))
-                res.AddResult(Not (.Item(13).FirstLineIndent = -120.45))
-                res.AddResult(Not (.Item(13).LeftIndent = 120.45))
+                res.AddResult(Not (.Item(13).FirstLineIndent = -120.45F))
+                res.AddResult(Not (.Item(13).LeftIndent = 120.45F))
                 res.AddResult(Not (.Item(15).CharacterUnitFirstLineIndent = -10))
-                res.AddResult(Not (.Item(15).FirstLineIndent = -120.45))
-                res.AddResult(Not (.Item(15).LeftIndent = 120.45))
+                res.AddResult(Not (.Item(15).FirstLineIndent = -120.45F))
+                res.AddResult(Not (.Item(15).LeftIndent = 120.45F))
             End With
         Catch ex As Exception   '例外が発生したときに行う処理は、Catchブロック内に記述する。
             ' Any exception adds a failing result, so the part reads as wrong instead of stopping
@@ -83,7 +83,7 @@ Public Class Q5_25
                     '第1文
                     Case "このたびは『北イタリ"
                         res.AddResult(th.Alignment = WdParagraphAlignment.wdAlignParagraphLeft)
-                        res.AddResult(th.LineSpacing = 13.7)
+                        res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
                         ' 9999999 is Word's wdUndefined, which Word returns when the range mixes
@@ -105,7 +105,7 @@ Public Class Q5_25
                         ' 第２文（リスト前）
                     Case "♪おみやげリスト♪－"
                         res.AddResult(th.Alignment = WdParagraphAlignment.wdAlignParagraphLeft)
-                        res.AddResult(th.LineSpacing = 13.7)
+                        res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
                         ' -16777216 is Word's automatic colour value.
@@ -123,7 +123,7 @@ Public Class Q5_25
                         '　第２文（リスト本体）１
                     Case "1.リアルト橋クッキ"
                         res.AddResult(th.Alignment = WdParagraphAlignment.wdAlignParagraphLeft)
-                        res.AddResult(th.LineSpacing = 13.7)
+                        res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
                         res.AddResult(th.Range.Font.Color = -16777216)    '黒
@@ -141,7 +141,7 @@ Public Class Q5_25
                         '　第２文（リスト後）
                     Case "♪お申し込み特典♪…"
                         res.AddResult(th.Alignment = WdParagraphAlignment.wdAlignParagraphLeft)
-                        res.AddResult(th.LineSpacing = 13.7)
+                        res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
                         res.AddResult(th.Range.Font.Color = -16777216)    '黒
@@ -159,7 +159,7 @@ Public Class Q5_25
                         ' タイトル
                     Case "欧州トラベル"
                         res.AddResult(th.Alignment = WdParagraphAlignment.wdAlignParagraphRight)
-                        res.AddResult(th.LineSpacing = 13.7)
+                        res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
                         res.AddResult(th.Range.Font.Color = 12611584)    '青緑
