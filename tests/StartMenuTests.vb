@@ -55,4 +55,36 @@ Public Class StartMenuTests
                    menu.StudyFolder.Close()
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ExitAsksThenRestoresTheTraineesStudyFolder()
+        Dim own As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), clsMos._StudyFolderName)
+        Directory.CreateDirectory(own)
+        File.WriteAllText(Path.Combine(own, "mine.txt"), "mine")
+        Try
+            Ui.Run(Sub()
+                       Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+                       Assert.True(menu.StudyFolder.Open())
+                       Assert.False(File.Exists(Path.Combine(own, "mine.txt")))
+                       File.WriteAllText(Path.Combine(own, "1-01.docx"), "")
+
+                       Ui.Answer(DialogResult.No)
+                       Dim closing As New FormClosingEventArgs(CloseReason.UserClosing, False)
+                       Ui.CallPrivate(menu, "velrovikStartMenu_FormClosing", menu, closing)
+                       Assert.True(closing.Cancel)
+
+                       Ui.Answer(DialogResult.Yes)
+                       closing = New FormClosingEventArgs(CloseReason.UserClosing, False)
+                       Ui.CallPrivate(menu, "velrovikStartMenu_FormClosing", menu, closing)
+                       Assert.False(closing.Cancel)
+                       Ui.CallPrivate(menu, "velrovikStartMenu_FormClosed", menu, New FormClosedEventArgs(CloseReason.UserClosing))
+                   End Sub)
+            Assert.Equal(2, Ui.Messages.Count)
+            Assert.True(File.Exists(Path.Combine(own, "mine.txt")))
+            Assert.False(File.Exists(Path.Combine(own, "1-01.docx")))
+            Assert.False(Directory.Exists(own & "_BACKUP"))
+        Finally
+            Directory.Delete(own, True)
+        End Try
+    End Sub
 End Class
