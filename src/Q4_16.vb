@@ -14,7 +14,7 @@ Public Class Q4_16
                 res.AddResult(.Item(10).FirstLineIndent = 10.5F)
                 res.AddResult(.Item(10).LeftIndent = 0.0F)
                 res.AddResult(.Item(11).FirstLineIndent = 10.5F)
-                res.AddResult(.Item(10).LeftIndent = 0.0F)
+                res.AddResult(.Item(11).LeftIndent = 0.0F)
                 ' Paragraphs 9 and 12 must keep a zero first-line indent, so indenting the
                 ' neighbours as well fails.
                 res.AddResult(.Item(9).FirstLineIndent = 0.0F)

@@ -123,6 +123,11 @@ Namespace Microsoft.Office.Interop.Word
             End If
         End Sub
 
+        ''' <summary>Makes this document the active one.</summary>
+        Public Sub Activate()
+            _App.Documents.Active = Me
+        End Sub
+
         ''' <summary>Sets ProtectionType to wdNoProtection; EnforceStyle stays.</summary>
         Public Sub Unprotect(Optional ByVal Password As Object = Nothing)
             ProtectionType = WdProtectionType.wdNoProtection
