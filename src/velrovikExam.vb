@@ -376,16 +376,15 @@ Public Class velrovikExam
             Next
         End If
 
-        _QuestQty = 0
+        ' QuestIndex is the question's place in the exam: Answer (dlgAnswer) opens Exam.QuestList
+        ' at it, and the strip shows it against the exam's question count.
+        _QuestQty = CShort(exam.QuestList.Count)
         For i As Integer = 0 To exam.QuestList.Count - 1
-            If _IsReviewQuest(exam.QuestList(i)) Then
-                _QuestQty += 1
-                If Not isResume Then
-                    Dim container As New clsExamQuestContainer
-                    container.QuestIndex = _QuestQty - 1
-                    container.ExamQuest = exam.QuestList(i)
-                    _QuestContainerList.Add(container)
-                End If
+            If Not isResume AndAlso _IsReviewQuest(exam.QuestList(i)) Then
+                Dim container As New clsExamQuestContainer
+                container.QuestIndex = i
+                container.ExamQuest = exam.QuestList(i)
+                _QuestContainerList.Add(container)
             End If
         Next
         If Not isResume AndAlso Not IsReview Then
