@@ -183,11 +183,12 @@ Public Class clsCommon
     Public Shared Sub SetMaxToolTipWidth(ByVal toolTip As ToolTip, ByVal width As Integer)
         Dim hwnd As IntPtr
 
-        ' ToolTip exposes no public Handle, so the non-public property is read by reflection;
-        ' InvokeMember throws if it is not found.
-        hwnd = CType(GetType(ToolTip).InvokeMember("Handle", _
-            Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.GetProperty, _
-            Nothing, toolTip, Nothing), IntPtr)
+        ' ToolTip exposes no public Handle, so the non-public property is read by reflection.
+        ' Mono's ToolTip has none: there the width is left as it is.
+        Dim handle As Reflection.PropertyInfo = GetType(ToolTip).GetProperty("Handle", _
+            Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        If handle Is Nothing Then Return
+        hwnd = CType(handle.GetValue(toolTip, Nothing), IntPtr)
 
         '最大幅を指定する (TTM_SETMAXTIPWIDTH)
         clsWinApi.SendMessage(hwnd, 1048UI, 0, width)

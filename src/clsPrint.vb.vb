@@ -59,9 +59,23 @@ Public Class clsPrint
 		Dim memoryImage As New Bitmap(ctrl.ClientRectangle.Width, ctrl.ClientRectangle.Height, g)
 		'指定したコントロールの表示を描画する為そのイメージをビットマップへ写し込む
 		ctrl.DrawToBitmap(memoryImage, New Rectangle(0, 0, ctrl.ClientRectangle.Width, ctrl.ClientRectangle.Height))
+		' Mono's DrawToBitmap paints the control alone, without its children: they are painted here.
+		_DrawChildren(ctrl, memoryImage, Point.Empty)
 		g.Dispose()
 		Return memoryImage
 	End Function
+
+	Private Sub _DrawChildren(ByVal ctrl As System.Windows.Forms.Control, ByVal image As Bitmap, ByVal offset As Point)
+		' Back to front, so the topmost child (index 0) is painted last.
+		For i As Integer = ctrl.Controls.Count - 1 To 0 Step -1
+			Dim child As System.Windows.Forms.Control = ctrl.Controls(i)
+			If child.Visible Then
+				Dim at As New Point(offset.X + child.Left, offset.Y + child.Top)
+				child.DrawToBitmap(image, New Rectangle(at, child.Size))
+				_DrawChildren(child, image, at)
+			End If
+		Next
+	End Sub
 
 	Private Sub prdCtrl_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 		' One page only, drawn at offset (20, 80); whatever exceeds the page at 80% is cut off.

@@ -233,7 +233,7 @@ Public Class ucAnswer
     End Function
 
     Private Function _GetAnswerFilesPath() As String
-        Return String.Format(AppDomain.CurrentDomain.BaseDirectory & "data\{0:0}\answerfiles\", _ExamNo)
+        Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", String.Format("{0:0}", _ExamNo), "answerfiles")
     End Function
 
 #End Region
