@@ -204,4 +204,24 @@ Public Class ExamScreenTests
                    Assert.Equal(ofc.DefRect, CType(Ui.CallPrivate(ofc, "_GetWindowSize", ofc.Hwnd), Drawing.Rectangle))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ResultButtonMarksTheQuestionNowAndShowsEachCase()
+        Ui.Run(Sub()
+                   _Menu.Exam.UseResult = True
+                   Dim screen As velrovikExam = _Show(velrovikExam.ReviewModes.None)
+                   _Click(screen, "pbpNext")
+                   Dim doc As Word.Document = _Word(screen).App.ActiveDocument
+                   doc.PageSetup.HeaderDistance = 28.35F
+                   doc.PageSetup.FooterDistance = 49.6F
+                   _Click(screen, "pbpResult")
+
+                   Dim pnlResult As Panel = CType(Ui.GetPrivate(screen, "pnlResult"), Panel)
+                   Assert.True(pnlResult.Visible)
+                   Assert.Equal("（1）　×", CType(Ui.GetPrivate(screen, "lblResult1"), Label).Text)
+                   Assert.Equal("（2）　○", CType(Ui.GetPrivate(screen, "lblResult2"), Label).Text)
+                   Assert.False(CType(Ui.GetPrivate(screen, "lblResult3"), Label).Visible)
+                   Assert.Equal({clsResult.ResultTypes.Miss, clsResult.ResultTypes.Right}, _Menu.Exam.QuestList(1).CaseList.Select(Function(c) c.Result).ToArray())
+               End Sub)
+    End Sub
 End Class
