@@ -60,23 +60,8 @@ Public Class Round1MarkingTests
         Return t
     End Function
 
-    ''' <summary>Word's flat XML: a pkg:package holding the parts given as name, XML, name, XML...</summary>
-    Private Shared Function _Package(ByVal ParamArray parts As String()) As String
-        Dim xml As String = "<pkg:package xmlns:pkg='http://schemas.microsoft.com/office/2006/xmlPackage'" &
-            " xmlns:w='http://schemas.openxmlformats.org/wordprocessingml/2006/main'" &
-            " xmlns:a='http://schemas.openxmlformats.org/drawingml/2006/main'" &
-            " xmlns:wp='http://schemas.openxmlformats.org/drawingml/2006/wordprocessingDrawing'" &
-            " xmlns:pic='http://schemas.openxmlformats.org/drawingml/2006/picture'>"
-        For i As Integer = 0 To parts.Length - 1 Step 2
-            xml &= "<pkg:part pkg:name='" & parts(i) & "'><pkg:xmlData>" & parts(i + 1) & "</pkg:xmlData></pkg:part>"
-        Next
-        Return xml & "</pkg:package>"
-    End Function
-
     Private Shared Function _Theme(ByVal name As String, ByVal colors As String, ByVal fonts As String, ByVal effects As String) As String
-        Return _Package("/word/theme/theme1.xml",
-            "<a:theme name='" & name & "'><a:themeElements><a:clrScheme name='" & colors & "'/>" &
-            "<a:fontScheme name='" & fonts & "'/><a:fmtScheme name='" & effects & "'/></a:themeElements></a:theme>")
+        Return NamedPackage("/word/theme/theme1.xml", WordXml.Theme(name, colors, fonts, effects))
     End Function
 
     Private Shared Sub _SetPageBorder(ByVal doc As Word.Document)
@@ -192,7 +177,7 @@ Public Class Round1MarkingTests
             Dim doc As Word.Document = bench.Open(8)
             ' Only the even-page footer is set: the built-in footer's table with the PAGE field and
             ' the company name, in a row of the section's session (rsid).
-            doc.WordOpenXML = _Package(
+            doc.WordOpenXML = NamedPackage(
                 "/word/document.xml",
                 "<w:document><w:body>" &
                 "<w:p><w:r><w:drawing><wp:inline><a:graphic><a:graphicData><pic:pic><pic:spPr><a:xfrm rot='600000'/></pic:spPr></pic:pic></a:graphicData></a:graphic></wp:inline></w:drawing></w:r></w:p>" &
@@ -364,7 +349,7 @@ Public Class Round1MarkingTests
             Dim doc As Word.Document = bench.Open(22)
             bench.Word.App.Options.DefaultFilePath(Word.WdDefaultFilePath.wdAutoRecoverPath) = bench.Folder
             doc.Protect(Word.WdProtectionType.wdAllowOnlyComments)
-            doc.WordOpenXML = _Package("/word/settings.xml", "<w:settings><w:documentProtection w:edit='comments' w:enforcement='1'/></w:settings>")
+            doc.WordOpenXML = NamedPackage("/word/settings.xml", "<w:settings><w:documentProtection w:edit='comments' w:enforcement='1'/></w:settings>")
             Assert.Equal(bench.AllRight(), bench.Mark())
             Assert.Equal(Word.WdProtectionType.wdAllowOnlyComments, doc.ProtectionType)
         End Using

@@ -69,19 +69,6 @@ Public Class Round2MarkingTests
         Return t
     End Function
 
-    ''' <summary>Word's flat XML package holding the given parts' XML.</summary>
-    Private Shared Function Package(ByVal ParamArray parts() As String) As String
-        Return "<pkg:package xmlns:pkg=""http://schemas.microsoft.com/office/2006/xmlPackage""" &
-            " xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""" &
-            " xmlns:wp=""http://schemas.openxmlformats.org/drawingml/2006/wordprocessingDrawing""" &
-            " xmlns:a=""http://schemas.openxmlformats.org/drawingml/2006/main""" &
-            " xmlns:pic=""http://schemas.openxmlformats.org/drawingml/2006/picture""" &
-            " xmlns:mc=""http://schemas.openxmlformats.org/markup-compatibility/2006""" &
-            " xmlns:v=""urn:schemas-microsoft-com:vml"">" &
-            String.Concat(parts.Select(Function(p) "<pkg:part><pkg:xmlData>" & p & "</pkg:xmlData></pkg:part>")) &
-            "</pkg:package>"
-    End Function
-
     ''' <summary>The document part with one paragraph of the given runs.</summary>
     Private Shared Function Body(ByVal runs As String) As String
         Return "<w:document><w:body><w:p>" & runs & "</w:p></w:body></w:document>"
@@ -91,12 +78,6 @@ Public Class Round2MarkingTests
     Private Shared Function Picture(ByVal placing As String, ByVal pic As String) As String
         Return Body("<w:r><w:drawing><wp:" & placing & "><a:graphic><a:graphicData><pic:pic>" & pic &
                     "</pic:pic></a:graphicData></a:graphic></wp:" & placing & "></w:drawing></w:r>")
-    End Function
-
-    ''' <summary>The theme part: the theme's name and its colour, font and effect schemes' names.</summary>
-    Private Shared Function Theme(ByVal name As String, ByVal colors As String, ByVal fonts As String, ByVal effects As String) As String
-        Return "<a:theme name=""" & name & """><a:themeElements><a:clrScheme name=""" & colors & """/>" &
-            "<a:fontScheme name=""" & fonts & """/><a:fmtScheme name=""" & effects & """/></a:themeElements></a:theme>"
     End Function
 
     ''' <summary>Clip art searched for word with Office.com's content, and one picture inserted at start.</summary>

@@ -45,20 +45,9 @@ Public Class Round3MarkingTests
         Next
     End Sub
 
-    ''' <summary>Word's flat XML package with one part holding xmlData.</summary>
-    Private Shared Function Package(ByVal partName As String, ByVal xmlData As String) As String
-        Return "<pkg:package xmlns:pkg=""http://schemas.microsoft.com/office/2006/xmlPackage""" &
-            " xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""" &
-            " xmlns:wp=""http://schemas.openxmlformats.org/drawingml/2006/wordprocessingDrawing""" &
-            " xmlns:a=""http://schemas.openxmlformats.org/drawingml/2006/main""" &
-            " xmlns:pic=""http://schemas.openxmlformats.org/drawingml/2006/picture""" &
-            " xmlns:wps=""http://schemas.microsoft.com/office/word/2010/wordprocessingShape"">" &
-            "<pkg:part pkg:name=""" & partName & """><pkg:xmlData>" & xmlData & "</pkg:xmlData></pkg:part></pkg:package>"
-    End Function
-
     ''' <summary>The package's document part with body as w:body's content.</summary>
     Private Shared Function Body(ByVal content As String) As String
-        Return Package("/word/document.xml", "<w:document><w:body>" & content & "</w:body></w:document>")
+        Return NamedPackage("/word/document.xml", "<w:document><w:body>" & content & "</w:body></w:document>")
     End Function
 #End Region
 
@@ -158,7 +147,7 @@ Public Class Round3MarkingTests
         Using bench As New QuestBench(3)
             Dim doc = bench.Open(7)
             doc.Protect(Word.WdProtectionType.wdAllowOnlyReading, False, "uriage")
-            doc.WordOpenXML = Package("/word/settings.xml",
+            doc.WordOpenXML = NamedPackage("/word/settings.xml",
                 "<w:settings><w:documentProtection w:edit=""readOnly"" w:enforcement=""1"" w:cryptProviderType=""rsaFull"" w:cryptAlgorithmClass=""hash""/></w:settings>")
             Assert.Equal(bench.AllRight(), bench.Mark())
             ' The mark unprotects with the password to check it, then protects again.

@@ -83,14 +83,6 @@ Public Class Round4MarkingTests
                               End Function).ToArray()
     End Function
 
-    ''' <summary>Word's flat XML package with the parts given, every namespace of clsMos declared at the top.</summary>
-    Private Shared Function Package(ByVal ParamArray parts() As String) As String
-        Dim ns As String = String.Join(" ", clsMos.XmlNamespaceList.Select(Function(n) String.Format("xmlns:{0}=""{1}""", n(0), n(1))))
-        Return "<pkg:package " & ns & ">" &
-            String.Concat(parts.Select(Function(p) "<pkg:part><pkg:xmlData>" & p & "</pkg:xmlData></pkg:part>")) &
-            "</pkg:package>"
-    End Function
-
     ''' <summary>A floating picture named name whose blip has the given attributes.</summary>
     Private Shared Function AnchoredPicture(ByVal name As String, ByVal blipAttributes As String) As String
         Return "<w:r><w:drawing><wp:anchor><wp:docPr id=""1"" name=""" & name & """/><a:graphic><a:graphicData><pic:pic><pic:blipFill>" &

@@ -35,14 +35,8 @@ Public Class Round5MarkingTests
         Return t
     End Function
 
-    ''' <summary>Word's flat XML package holding body, with every prefix of clsMos.XmlNamespaceList declared.</summary>
-    Private Shared Function Package(ByVal body As String) As String
-        Dim ns As String = String.Join(" ", clsMos.XmlNamespaceList.Select(Function(n) String.Format("xmlns:{0}=""{1}""", n(0), n(1))))
-        Return "<pkg:package " & ns & "><pkg:part><pkg:xmlData>" & body & "</pkg:xmlData></pkg:part></pkg:package>"
-    End Function
-
     Private Shared Function ThemeXml(ByVal theme As String, ByVal colors As String, ByVal fonts As String, ByVal effects As String) As String
-        Return Package(String.Format("<a:theme name=""{0}""><a:themeElements><a:clrScheme name=""{1}""/><a:fontScheme name=""{2}""/><a:fmtScheme name=""{3}""/></a:themeElements></a:theme>", theme, colors, fonts, effects))
+        Return Package(WordXml.Theme(theme, colors, fonts, effects))
     End Function
 
     ''' <summary>A table of contents from heading levels 1 to 3 with page numbers and hyperlinks, at start.</summary>

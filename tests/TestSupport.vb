@@ -199,3 +199,31 @@ Public Class QuestBench
         Return Quest.CaseList.Select(Function(c) clsResult.ResultTypes.Right).ToArray()
     End Function
 End Class
+
+''' <summary>
+''' Word's flat XML package, as Document.WordOpenXML gives it, for the marking tests: every prefix
+''' of clsMos.XmlNamespaceList is declared at its top.
+''' </summary>
+Public Module WordXml
+    ''' <summary>A package of one part per XML given.</summary>
+    Public Function Package(ByVal ParamArray parts() As String) As String
+        Return _Package(parts.Select(Function(p) "<pkg:part><pkg:xmlData>" & p & "</pkg:xmlData></pkg:part>"))
+    End Function
+
+    ''' <summary>A package of named parts, given as name, XML, name, XML...</summary>
+    Public Function NamedPackage(ByVal ParamArray namesAndParts() As String) As String
+        Return _Package(Enumerable.Range(0, namesAndParts.Length \ 2).Select(
+            Function(i) "<pkg:part pkg:name=""" & namesAndParts(2 * i) & """><pkg:xmlData>" & namesAndParts(2 * i + 1) & "</pkg:xmlData></pkg:part>"))
+    End Function
+
+    Private Function _Package(ByVal parts As IEnumerable(Of String)) As String
+        Dim ns As String = String.Join(" ", clsMos.XmlNamespaceList.Select(Function(n) String.Format("xmlns:{0}=""{1}""", n(0), n(1))))
+        Return "<pkg:package " & ns & ">" & String.Concat(parts) & "</pkg:package>"
+    End Function
+
+    ''' <summary>The theme part: the theme's name and its colour, font and effect schemes' names.</summary>
+    Public Function Theme(ByVal name As String, ByVal colors As String, ByVal fonts As String, ByVal effects As String) As String
+        Return "<a:theme name=""" & name & """><a:themeElements><a:clrScheme name=""" & colors & """/>" &
+            "<a:fontScheme name=""" & fonts & """/><a:fmtScheme name=""" & effects & """/></a:themeElements></a:theme>"
+    End Function
+End Module
