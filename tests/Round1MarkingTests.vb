@@ -14,25 +14,13 @@ Public Class Round1MarkingTests
     Private Const _ClipArtKey As String = "Software\Microsoft\Office\14.0\Common\ClipArt"
     Private Const _FixedFormatKey As String = "Software\Microsoft\Office\14.0\Common\FixedFormat"
     Private Const _Miss As clsResult.ResultTypes = clsResult.ResultTypes.Miss
-    Private ReadOnly _RegValues As New List(Of String())
+    Private ReadOnly _Registry As New KeptRegistry()
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each v As String() In _RegValues
-            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(v(0), True)
-                If key IsNot Nothing Then key.DeleteValue(v(1), False)
-            End Using
-        Next
+        _Registry.Dispose()
     End Sub
 
 #Region "State helpers"
-    ''' <summary>Sets a value under HKCU (making the key if need be); Dispose deletes it.</summary>
-    Private Sub _SetReg(ByVal keyName As String, ByVal name As String, ByVal value As Object, ByVal kind As RegistryValueKind)
-        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(keyName)
-            key.SetValue(name, value, kind)
-        End Using
-        _RegValues.Add({keyName, name})
-    End Sub
-
     ''' <summary>Appends n empty paragraphs to paras and returns paras.</summary>
     Private Shared Function _Paragraphs(ByVal paras As Word.Paragraphs, ByVal n As Integer) As Word.Paragraphs
         For i As Integer = 1 To n
@@ -188,8 +176,8 @@ Public Class Round1MarkingTests
                 "<w:tr w:rsidR='00A1B2C3'><w:tc><w:tcPr><w:shd w:val='clear' w:color='auto' w:fill='943634' w:themeFill='accent2' w:themeFillShade='BF'/></w:tcPr>" &
                 "<w:p><w:pPr><w:rPr><w:b/><w:bCs/><w:color w:val='FFFFFF' w:themeColor='background1'/></w:rPr></w:pPr><w:r><w:instrText>PAGE   \* MERGEFORMAT</w:instrText></w:r></w:p></w:tc>" &
                 "<w:tc><w:p><w:pPr><w:pStyle w:val='a5'/></w:pPr><w:sdt><w:sdtContent><w:r><w:t>サンプル出版</w:t></w:r></w:sdtContent></w:sdt></w:p></w:tc></w:tr></w:tbl></w:ftr>")
-            _SetReg(_ClipArtKey, "SearchString", "会議", RegistryValueKind.String)
-            _SetReg(_ClipArtKey, "Online", 2, RegistryValueKind.DWord)
+            _Registry.SetValue(_ClipArtKey, "SearchString", "会議", RegistryValueKind.String)
+            _Registry.SetValue(_ClipArtKey, "Online", 2, RegistryValueKind.DWord)
             Dim picture As New Word.InlineShape
             picture.Range.Start = 4573
             doc.Range.InlineShapes.List.Add(picture)
@@ -366,7 +354,7 @@ Public Class Round1MarkingTests
             paras(13).Range.Text = "カラーリング；1,500円；1,350円；1ポイント" & vbCr
             paras(14).Range.Text = "マッサージ；2,000円；1,800円；1ポイント" & vbCr
             ' "Open the file after publishing" off, and the PDF in the study folder.
-            _SetReg(_FixedFormatKey, "ViewFixedFormat", 0, RegistryValueKind.DWord)
+            _Registry.SetValue(_FixedFormatKey, "ViewFixedFormat", 0, RegistryValueKind.DWord)
             File.WriteAllText(Path.Combine(bench.Folder, "1-23.pdf"), "")
             Assert.Equal(bench.AllRight(), bench.Mark())
         End Using
@@ -463,7 +451,7 @@ Public Class Round1MarkingTests
     Public Sub PdfNotSavedIsMiss()
         Using bench As New QuestBench(1)
             bench.Open(23)
-            _SetReg(_FixedFormatKey, "ViewFixedFormat", 0, RegistryValueKind.DWord)
+            _Registry.SetValue(_FixedFormatKey, "ViewFixedFormat", 0, RegistryValueKind.DWord)
             Assert.Equal(_Miss, bench.Mark()(1))
         End Using
     End Sub

@@ -13,36 +13,11 @@ Public Class Round2MarkingTests
     Private Const FixedFormatKey As String = "Software\Microsoft\Office\14.0\Common\FixedFormat"
     Private Const WordOptionsKey As String = "Software\Microsoft\Office\14.0\Word\Options"
 
-    ' The registry values that these questions or their hooks write, as they were before the test
-    ' (a key that SetReg makes is left, empty).
-    Private ReadOnly _Kept As New List(Of Tuple(Of String, String, Object, RegistryValueKind))
-
-    Public Sub New()
-        For Each pair As String() In New String()() {New String() {ClipArtKey, "SearchString"}, New String() {ClipArtKey, "Online"}, New String() {FixedFormatKey, "ViewFixedFormat"}, New String() {WordOptionsKey, "KeepUnsavedChanges"}}
-            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(pair(0))
-                Dim value As Object = If(key Is Nothing, Nothing, key.GetValue(pair(1)))
-                _Kept.Add(Tuple.Create(pair(0), pair(1), value, If(value Is Nothing, RegistryValueKind.Unknown, key.GetValueKind(pair(1)))))
-            End Using
-        Next
-    End Sub
+    ' The registry values that these questions or their hooks write, put back after each test.
+    Private ReadOnly _Registry As New KeptRegistry(ClipArtKey, "SearchString", ClipArtKey, "Online", FixedFormatKey, "ViewFixedFormat", WordOptionsKey, "KeepUnsavedChanges")
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each kept In _Kept
-            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(kept.Item1, True)
-                If key Is Nothing Then Continue For
-                If kept.Item3 Is Nothing Then
-                    key.DeleteValue(kept.Item2, False)
-                Else
-                    key.SetValue(kept.Item2, kept.Item3, kept.Item4)
-                End If
-            End Using
-        Next
-    End Sub
-
-    Private Shared Sub SetReg(ByVal keyName As String, ByVal name As String, ByVal value As Object, ByVal kind As RegistryValueKind)
-        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(keyName)
-            key.SetValue(name, value, kind)
-        End Using
+        _Registry.Dispose()
     End Sub
 
     ''' <summary>Appends count empty paragraphs to the document and returns its paragraphs.</summary>
@@ -81,9 +56,9 @@ Public Class Round2MarkingTests
     End Function
 
     ''' <summary>Clip art searched for word with Office.com's content, and one picture inserted at start.</summary>
-    Private Shared Sub InsertClipArt(ByVal doc As Word.Document, ByVal word As String, ByVal start As Integer, ByVal pic As String)
-        SetReg(ClipArtKey, "SearchString", word, RegistryValueKind.String)
-        SetReg(ClipArtKey, "Online", 2, RegistryValueKind.DWord)
+    Private Sub InsertClipArt(ByVal doc As Word.Document, ByVal word As String, ByVal start As Integer, ByVal pic As String)
+        _Registry.SetValue(ClipArtKey, "SearchString", word, RegistryValueKind.String)
+        _Registry.SetValue(ClipArtKey, "Online", 2, RegistryValueKind.DWord)
         doc.Range().InlineShapes.List.Add(New Word.InlineShape With {.Range = New Word.Range With {.Start = start}})
         doc.WordOpenXML = Package(Picture("inline", pic))
     End Sub
@@ -131,7 +106,7 @@ Public Class Round2MarkingTests
         Using bench As New QuestBench(2)
             Dim doc = bench.Open(3)
             InsertClipArt(doc, "河", 212, RoundRectNoLine)
-            SetReg(FixedFormatKey, "ViewFixedFormat", 0, RegistryValueKind.DWord)
+            _Registry.SetValue(FixedFormatKey, "ViewFixedFormat", 0, RegistryValueKind.DWord)
             File.WriteAllText(Path.Combine(bench.Folder, "内覧会案内.pdf"), "")
             Assert.Equal(bench.AllRight(), bench.Mark())
         End Using
@@ -467,7 +442,7 @@ Public Class Round2MarkingTests
         Using bench As New QuestBench(2)
             Dim doc = bench.Open(25)
             InsertClipArt(doc, "エアポート", 430, BrightLowContrast)
-            SetReg(ClipArtKey, "Online", 1, RegistryValueKind.DWord)
+            _Registry.SetValue(ClipArtKey, "Online", 1, RegistryValueKind.DWord)
             Assert.Equal(clsResult.ResultTypes.Miss, bench.Mark()(0))
         End Using
     End Sub

@@ -12,30 +12,10 @@ Public Class Round4MarkingTests
     Private Const _ClipArtKey As String = "Software\Microsoft\Office\14.0\Common\ClipArt"
     Private Const _FixedFormatKey As String = "Software\Microsoft\Office\14.0\Common\FixedFormat"
     ' The registry values these tests set, kept before each test and put back after it.
-    Private Shared ReadOnly _RegValues As String()() = {
-        New String() {_ClipArtKey, "SearchString"},
-        New String() {_ClipArtKey, "Online"},
-        New String() {_FixedFormatKey, "ViewFixedFormat"}}
-    Private ReadOnly _KeptValues As New List(Of Object)
-
-    Public Sub New()
-        For Each v In _RegValues
-            _KeptValues.Add(clsCommon.GetRegValue(v(0), v(1)))
-        Next
-    End Sub
+    Private ReadOnly _Registry As New KeptRegistry(_ClipArtKey, "SearchString", _ClipArtKey, "Online", _FixedFormatKey, "ViewFixedFormat")
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For i As Integer = 0 To _RegValues.Length - 1
-            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(_RegValues(i)(0), True)
-                If key Is Nothing Then
-                    Continue For
-                ElseIf _KeptValues(i) Is Nothing Then
-                    key.DeleteValue(_RegValues(i)(1), False)
-                Else
-                    key.SetValue(_RegValues(i)(1), _KeptValues(i))
-                End If
-            End Using
-        Next
+        _Registry.Dispose()
     End Sub
 
     ''' <summary>Gives rng one paragraph per text, each ending in CR, placed one after another from rng.Start.</summary>
@@ -260,10 +240,8 @@ Public Class Round4MarkingTests
     Public Sub TexturizedClipArtAndPageNumberInTheFooterTable_Q4_12()
         Using bench As New QuestBench(4)
             Dim doc = bench.Open(12)
-            Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(_ClipArtKey)
-                key.SetValue("SearchString", "インターネット コンピューター")
-                key.SetValue("Online", 2, RegistryValueKind.DWord)
-            End Using
+            _Registry.SetValue(_ClipArtKey, "SearchString", "インターネット コンピューター", RegistryValueKind.String)
+            _Registry.SetValue(_ClipArtKey, "Online", 2, RegistryValueKind.DWord)
             doc.WordOpenXML = Package(
                 "<w:document><w:body><w:p><w:r><w:t>を利用するときの注意点</w:t></w:r>" &
                 "<w:r><w:drawing><wp:inline><a:graphic><a:graphicData><pic:pic><pic:blipFill><a:blip r:embed=""rId1"">" &
@@ -455,9 +433,7 @@ Public Class Round4MarkingTests
                           "3.インターネットでむやみにダウンロードしない" & vbTab & "- 4 -", "")
             doc.TablesOfContents.List.Add(toc)
             AddParagraphs(doc.Range(), "", "", "", "", "", "", "", "", "", "", "", "", "1.ウイルス対策ソフトを使う")
-            Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(_FixedFormatKey)
-                key.SetValue("ViewFixedFormat", 0, RegistryValueKind.DWord)
-            End Using
+            _Registry.SetValue(_FixedFormatKey, "ViewFixedFormat", 0, RegistryValueKind.DWord)
             File.WriteAllBytes(Path.Combine(bench.Folder, "配布用.pdf"), New Byte(179999) {})
             Assert.Equal(bench.AllRight(), bench.Mark())
         End Using

@@ -227,3 +227,49 @@ Public Module WordXml
             "<a:fontScheme name=""" & fonts & """/><a:fmtScheme name=""" & effects & """/></a:themeElements></a:theme>"
     End Function
 End Module
+
+''' <summary>
+''' Values under HKCU that a test sets, or that a question's hooks write, put back as they were
+''' before the test on Dispose (a value that wasn't there is deleted; a key made stays).
+''' </summary>
+Public Class KeptRegistry
+    Implements IDisposable
+
+    Private ReadOnly _Kept As New List(Of Tuple(Of String, String, Object, Microsoft.Win32.RegistryValueKind))
+
+    ''' <summary>Keeps each value given as key, name, key, name...</summary>
+    Public Sub New(ByVal ParamArray keysAndNames() As String)
+        For i As Integer = 0 To keysAndNames.Length - 1 Step 2
+            _Keep(keysAndNames(i), keysAndNames(i + 1))
+        Next
+    End Sub
+
+    ''' <summary>Sets a value, making its key if need be.</summary>
+    Public Sub SetValue(ByVal keyName As String, ByVal name As String, ByVal value As Object, ByVal kind As Microsoft.Win32.RegistryValueKind)
+        _Keep(keyName, name)
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(keyName)
+            key.SetValue(name, value, kind)
+        End Using
+    End Sub
+
+    Private Sub _Keep(ByVal keyName As String, ByVal name As String)
+        If _Kept.Exists(Function(k) k.Item1 = keyName AndAlso k.Item2 = name) Then Return
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(keyName)
+            Dim value As Object = If(key Is Nothing, Nothing, key.GetValue(name))
+            _Kept.Add(Tuple.Create(keyName, name, value, If(value Is Nothing, Microsoft.Win32.RegistryValueKind.Unknown, key.GetValueKind(name))))
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each kept In _Kept
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(kept.Item1, True)
+                If key Is Nothing Then Continue For
+                If kept.Item3 Is Nothing Then
+                    key.DeleteValue(kept.Item2, False)
+                Else
+                    key.SetValue(kept.Item2, kept.Item3, kept.Item4)
+                End If
+            End Using
+        Next
+    End Sub
+End Class
