@@ -365,7 +365,6 @@ Public Class velrovikExam
         Dim exam As clsExam = _StartMenu.Exam
         Dim isResume As Boolean = clsBackup.IsExist
 
-        _QuestContainerList.Clear()
         _SkipQty = 0
         If isResume Then
             Dim backup As New clsBackup
@@ -374,22 +373,24 @@ Public Class velrovikExam
             For Each container As clsExamQuestContainer In _QuestContainerList
                 If container.IsSkip Then _SkipQty += 1
             Next
+        Else
+            _QuestContainerList.Clear()
+            For i As Integer = 0 To exam.QuestList.Count - 1
+                If _IsReviewQuest(exam.QuestList(i)) Then
+                    Dim container As New clsExamQuestContainer
+                    container.QuestIndex = i
+                    container.ExamQuest = exam.QuestList(i)
+                    _QuestContainerList.Add(container)
+                End If
+            Next
+            If Not IsReview Then
+                exam.StartDate = Now
+            End If
         End If
 
         ' QuestIndex is the question's place in the exam: Answer (dlgAnswer) opens Exam.QuestList
         ' at it, and the strip shows it against the exam's question count.
         _QuestQty = CShort(exam.QuestList.Count)
-        For i As Integer = 0 To exam.QuestList.Count - 1
-            If Not isResume AndAlso _IsReviewQuest(exam.QuestList(i)) Then
-                Dim container As New clsExamQuestContainer
-                container.QuestIndex = i
-                container.ExamQuest = exam.QuestList(i)
-                _QuestContainerList.Add(container)
-            End If
-        Next
-        If Not isResume AndAlso Not IsReview Then
-            exam.StartDate = Now
-        End If
 
         '画面下部に配置し、その上をOFFICEの領域とする
         Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
