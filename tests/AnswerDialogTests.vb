@@ -5,13 +5,8 @@
 Public Class AnswerDialogTests
     Implements IDisposable
 
-    Private ReadOnly _Sounds As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "1", "answerfiles", "sounds")
-    Private ReadOnly _MadeSounds As Boolean = Not Directory.Exists(_Sounds)
-
     Public Sub Dispose() Implements IDisposable.Dispose
         Ui.Reset()
-        File.Delete(Path.Combine(_Sounds, "1-01-1-99.mp3"))
-        If _MadeSounds AndAlso Directory.Exists(_Sounds) Then Directory.Delete(_Sounds)
     End Sub
 
     ''' <summary>Picks round 1 on the start menu and opens its answer animation with act run on it.</summary>
@@ -62,13 +57,14 @@ Public Class AnswerDialogTests
 
     <Fact>
     Public Sub AutoPlayRunsOnToTheNextCaseWhenTheNarrationEnds()
-        ' The shipped data has no narration: a placeholder for question 1's only step.
-        Directory.CreateDirectory(_Sounds)
-        File.WriteAllBytes(Path.Combine(_Sounds, "1-01-1-99.mp3"), New Byte() {0})
+        ' The shipped narration of each step runs to its end on the media player's stand-in, and
+        ' the next step follows a second later.
         WithRound1Answer(Sub(dlg)
                              Assert.Equal("1-1", Showing(dlg))
-                             Ui.Pump(2000)
+                             Ui.Pump(1500)
                              Assert.Equal("2-1", Showing(dlg))
+                             Ui.Pump(1000)
+                             Assert.Equal("2-2", Showing(dlg))
                          End Sub)
     End Sub
 End Class
