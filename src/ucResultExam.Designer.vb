@@ -40,7 +40,7 @@ Partial Class ucResultExam
         Me.lblCount.ForeColor = System.Drawing.Color.Black
         Me.lblCount.Location = New System.Drawing.Point(201, 6)
         Me.lblCount.Name = "lblCount"
-        Me.lblCount.Size = New System.Drawing.Size(60, 12)
+        Me.lblCount.Size = New System.Drawing.Size(60, 13)
         Me.lblCount.TabIndex = 42
         Me.lblCount.Text = "１０回目"
         Me.lblCount.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -51,7 +51,7 @@ Partial Class ucResultExam
         Me.lblExamNo.ForeColor = System.Drawing.Color.Black
         Me.lblExamNo.Location = New System.Drawing.Point(40, 6)
         Me.lblExamNo.Name = "lblExamNo"
-        Me.lblExamNo.Size = New System.Drawing.Size(95, 12)
+        Me.lblExamNo.Size = New System.Drawing.Size(95, 13)
         Me.lblExamNo.TabIndex = 43
         Me.lblExamNo.Text = "第１回模擬試験"
         '
@@ -61,7 +61,7 @@ Partial Class ucResultExam
         Me.lblStartDate.ForeColor = System.Drawing.Color.Black
         Me.lblStartDate.Location = New System.Drawing.Point(341, 6)
         Me.lblStartDate.Name = "lblStartDate"
-        Me.lblStartDate.Size = New System.Drawing.Size(70, 12)
+        Me.lblStartDate.Size = New System.Drawing.Size(70, 13)
         Me.lblStartDate.TabIndex = 42
         Me.lblStartDate.Text = "2010.07.19"
         '

@@ -51,7 +51,7 @@ Partial Class ucResultQuest
         Me.lblStandard3.Font = New System.Drawing.Font("ＭＳ ゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(128, Byte))
         Me.lblStandard3.Location = New System.Drawing.Point(86, 3)
         Me.lblStandard3.Name = "lblStandard3"
-        Me.lblStandard3.Size = New System.Drawing.Size(17, 12)
+        Me.lblStandard3.Size = New System.Drawing.Size(17, 13)
         Me.lblStandard3.TabIndex = 28
         Me.lblStandard3.Text = "１"
         Me.lblStandard3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -63,7 +63,7 @@ Partial Class ucResultQuest
         Me.lblStandard2.Font = New System.Drawing.Font("ＭＳ ゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(128, Byte))
         Me.lblStandard2.Location = New System.Drawing.Point(58, 3)
         Me.lblStandard2.Name = "lblStandard2"
-        Me.lblStandard2.Size = New System.Drawing.Size(17, 12)
+        Me.lblStandard2.Size = New System.Drawing.Size(17, 13)
         Me.lblStandard2.TabIndex = 27
         Me.lblStandard2.Text = "１"
         Me.lblStandard2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -87,7 +87,7 @@ Partial Class ucResultQuest
         Me.lblStandard1.Font = New System.Drawing.Font("ＭＳ ゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(128, Byte))
         Me.lblStandard1.Location = New System.Drawing.Point(30, 3)
         Me.lblStandard1.Name = "lblStandard1"
-        Me.lblStandard1.Size = New System.Drawing.Size(17, 12)
+        Me.lblStandard1.Size = New System.Drawing.Size(17, 13)
         Me.lblStandard1.TabIndex = 24
         Me.lblStandard1.Text = "１"
         Me.lblStandard1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -41,7 +41,7 @@ Partial Class ucResultStandard
         Me.lblNo.ForeColor = System.Drawing.Color.Black
         Me.lblNo.Location = New System.Drawing.Point(7, 5)
         Me.lblNo.Name = "lblNo"
-        Me.lblNo.Size = New System.Drawing.Size(77, 12)
+        Me.lblNo.Size = New System.Drawing.Size(77, 13)
         Me.lblNo.TabIndex = 37
         Me.lblNo.Text = "内容評価基準"
         '
@@ -68,7 +68,7 @@ Partial Class ucResultStandard
         Me.lblResult.ForeColor = System.Drawing.Color.Black
         Me.lblResult.Location = New System.Drawing.Point(520, 5)
         Me.lblResult.Name = "lblResult"
-        Me.lblResult.Size = New System.Drawing.Size(125, 12)
+        Me.lblResult.Size = New System.Drawing.Size(125, 13)
         Me.lblResult.TabIndex = 37
         Me.lblResult.Text = "２５設問中２５問正答"
         Me.lblResult.TextAlign = System.Drawing.ContentAlignment.MiddleRight

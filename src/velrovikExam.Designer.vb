@@ -143,8 +143,8 @@ Partial Class velrovikExam
         '
         Me.pnlQuestNo.Anchor = System.Windows.Forms.AnchorStyles.Left
         Me.pnlQuestNo.Controls.Add(Me.lblSkip)
-        Me.pnlQuestNo.Controls.Add(Me.lblQQty)
         Me.pnlQuestNo.Controls.Add(Me.lblQIndex)
+        Me.pnlQuestNo.Controls.Add(Me.lblQQty)
         Me.pnlQuestNo.Location = New System.Drawing.Point(6, 7)
         Me.pnlQuestNo.Name = "pnlQuestNo"
         Me.pnlQuestNo.Size = New System.Drawing.Size(130, 24)
@@ -157,7 +157,7 @@ Partial Class velrovikExam
         Me.lblSkip.ForeColor = System.Drawing.Color.White
         Me.lblSkip.Location = New System.Drawing.Point(50, 9)
         Me.lblSkip.Name = "lblSkip"
-        Me.lblSkip.Size = New System.Drawing.Size(76, 11)
+        Me.lblSkip.Size = New System.Drawing.Size(76, 12)
         Me.lblSkip.TabIndex = 7
         Me.lblSkip.Text = "(スキップ数 25)"
         Me.lblSkip.TextAlign = System.Drawing.ContentAlignment.BottomLeft
@@ -169,7 +169,7 @@ Partial Class velrovikExam
         Me.lblQQty.ForeColor = System.Drawing.Color.White
         Me.lblQQty.Location = New System.Drawing.Point(23, 8)
         Me.lblQQty.Name = "lblQQty"
-        Me.lblQQty.Size = New System.Drawing.Size(26, 12)
+        Me.lblQQty.Size = New System.Drawing.Size(26, 13)
         Me.lblQQty.TabIndex = 7
         Me.lblQQty.Text = "/25"
         Me.lblQQty.TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -181,7 +181,7 @@ Partial Class velrovikExam
         Me.lblQIndex.ForeColor = System.Drawing.Color.White
         Me.lblQIndex.Location = New System.Drawing.Point(5, 6)
         Me.lblQIndex.Name = "lblQIndex"
-        Me.lblQIndex.Size = New System.Drawing.Size(23, 14)
+        Me.lblQIndex.Size = New System.Drawing.Size(23, 15)
         Me.lblQIndex.TabIndex = 7
         Me.lblQIndex.Text = "25"
         Me.lblQIndex.TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -212,7 +212,7 @@ Partial Class velrovikExam
         Me.lblTime.ForeColor = System.Drawing.Color.White
         Me.lblTime.Location = New System.Drawing.Point(25, 6)
         Me.lblTime.Name = "lblTime"
-        Me.lblTime.Size = New System.Drawing.Size(50, 12)
+        Me.lblTime.Size = New System.Drawing.Size(50, 13)
         Me.lblTime.TabIndex = 7
         Me.lblTime.Text = "49:59"
         Me.lblTime.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

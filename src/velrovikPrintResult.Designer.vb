@@ -221,7 +221,7 @@ Partial Class velrovikPrintResult
         Me.lblQuest.ForeColor = System.Drawing.Color.Black
         Me.lblQuest.Location = New System.Drawing.Point(2, 490)
         Me.lblQuest.Name = "lblQuest"
-        Me.lblQuest.Size = New System.Drawing.Size(928, 18)
+        Me.lblQuest.Size = New System.Drawing.Size(928, 20)
         Me.lblQuest.TabIndex = 56
         Me.lblQuest.Text = "■問題別詳細"
         '
@@ -232,7 +232,7 @@ Partial Class velrovikPrintResult
         Me.lblStandard.ForeColor = System.Drawing.Color.Black
         Me.lblStandard.Location = New System.Drawing.Point(2, 205)
         Me.lblStandard.Name = "lblStandard"
-        Me.lblStandard.Size = New System.Drawing.Size(928, 18)
+        Me.lblStandard.Size = New System.Drawing.Size(928, 20)
         Me.lblStandard.TabIndex = 57
         Me.lblStandard.Text = "■内容評価基準別正答率"
         '

@@ -70,7 +70,7 @@ Partial Class velrovikStartMenu
         Me.lblVersion.ForeColor = System.Drawing.Color.Black
         Me.lblVersion.Location = New System.Drawing.Point(946, 9)
         Me.lblVersion.Name = "lblVersion"
-        Me.lblVersion.Size = New System.Drawing.Size(50, 12)
+        Me.lblVersion.Size = New System.Drawing.Size(50, 13)
         Me.lblVersion.TabIndex = 1
         Me.lblVersion.Text = "00-000"
         Me.lblVersion.TextAlign = System.Drawing.ContentAlignment.TopRight

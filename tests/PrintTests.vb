@@ -30,9 +30,12 @@ Public Class PrintTests
         End Using
     End Function
 
-    ''' <summary>The share of the page's pixels that carry ink, as pdftoppm renders it in grey.</summary>
-    Private Shared Function Ink(ByVal file As String) As Double
-        Dim info As New Diagnostics.ProcessStartInfo("pdftoppm", "-r 30 -gray """ & file & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+    ''' <summary>
+    ''' The page as pdftoppm renders it in grey at 100 dpi, a pixel a hundredth of an inch (the unit
+    ''' clsPrint draws in): its pixels, a byte each, row after row of width.
+    ''' </summary>
+    Private Shared Function Render(ByVal file As String, ByRef width As Integer) As Byte()
+        Dim info As New Diagnostics.ProcessStartInfo("pdftoppm", "-r 100 -gray """ & file & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Dim pgm As New MemoryStream
         Using p As Diagnostics.Process = Diagnostics.Process.Start(info)
             p.StandardOutput.BaseStream.CopyTo(pgm)
@@ -40,12 +43,23 @@ Public Class PrintTests
         End Using
         ' A binary PGM: "P5", the size and the maximum value on three lines, then a byte a pixel.
         Dim bytes As Byte() = pgm.ToArray()
-        Dim start As Integer = 0
-        For line As Integer = 1 To 3
-            start = Array.IndexOf(bytes, CByte(10), start) + 1
+        Dim lines As String() = Text.Encoding.ASCII.GetString(bytes, 0, 40).Split(ControlChars.Lf)
+        width = CInt(lines(1).Split(" "c)(0))
+        Return bytes.Skip(lines(0).Length + lines(1).Length + lines(2).Length + 3).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The dark pixels of the page where the report's area, in pnlPrint's pixels, is printed: clsPrint
+    ''' draws its capture of pnlPrint at (20, 80) and at 80%.
+    ''' </summary>
+    Private Shared Function DarkIn(ByVal page As Byte(), ByVal width As Integer, ByVal area As Drawing.Rectangle) As Integer
+        Dim count As Integer = 0
+        For y As Integer = CInt(80 + area.Top * 0.8) To CInt(80 + area.Bottom * 0.8) - 1
+            For x As Integer = CInt(20 + area.Left * 0.8) To CInt(20 + area.Right * 0.8) - 1
+                If page(y * width + x) < 128 Then count += 1
+            Next
         Next
-        Dim pixels As Byte() = bytes.Skip(start).ToArray()
-        Return pixels.Count(Function(b) b < 160) / pixels.Length
+        Return count
     End Function
 
     <Fact>
@@ -69,7 +83,12 @@ Public Class PrintTests
         End While
         Assert.NotNull(_Printed)
         Assert.Equal(1, count)
-        Assert.True(Ink(_Printed) > 0.005, "the page is blank")
+        ' The heading ■問題別詳細 (lblQuest) and the first question row's 問題1 (its lblQuestName, in
+        ' pnlQuestList) stand in white: their text leaves dark pixels there.
+        Dim width As Integer
+        Dim page As Byte() = Render(_Printed, width)
+        Assert.True(DarkIn(page, width, New Drawing.Rectangle(2, 490, 140, 20)) > 20, "■問題別詳細 is not drawn")
+        Assert.True(DarkIn(page, width, New Drawing.Rectangle(56, 569, 60, 18)) > 20, "問題1 is not drawn")
         Assert.Single(Pdfs().Except(_Before))
     End Sub
 
