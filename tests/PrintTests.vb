@@ -65,10 +65,7 @@ Public Class PrintTests
     <Fact>
     Public Sub PrintingTheReportOfAMarkedExamWritesOnePage()
         Ui.Run(Sub()
-                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
-                   menu.Exam = MarkedRound1()
-                   menu.ChangeForm(menu, GetType(velrovikResult))
-                   Dim result As velrovikResult = Ui.DefaultForm(Of velrovikResult)()
+                   Dim result As velrovikResult = ShowMarkedResults()
                    Ui.CallPrivate(result, "pbpPrint_Click", result, EventArgs.Empty)
                    Assert.Empty(Ui.Messages)
                    Assert.True(result.Visible)
@@ -100,10 +97,7 @@ Public Class PrintTests
         cups.SetValue(Nothing, False)
         Try
             Ui.Run(Sub()
-                       Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
-                       menu.Exam = MarkedRound1()
-                       menu.ChangeForm(menu, GetType(velrovikResult))
-                       Dim result As velrovikResult = Ui.DefaultForm(Of velrovikResult)()
+                       Dim result As velrovikResult = ShowMarkedResults()
                        Ui.CallPrivate(result, "pbpPrint_Click", result, EventArgs.Empty)
                    End Sub)
         Finally

@@ -25,6 +25,14 @@ Friend Module ResultFlow
         Return exam
     End Function
 
+    ''' <summary>Opens the results screen of MarkedRound1 as the start menu does. Call on the UI thread.</summary>
+    Public Function ShowMarkedResults() As velrovikResult
+        Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+        menu.Exam = MarkedRound1()
+        menu.ChangeForm(menu, GetType(velrovikResult))
+        Return Ui.DefaultForm(Of velrovikResult)()
+    End Function
+
     ''' <summary>The percentage a bar graph shows: where its bar ends on the top row of pixels.</summary>
     Public Function BarRate(ByVal pic As PictureBox, ByVal background As Color) As Integer
         Dim bmp As Bitmap = CType(pic.Image, Bitmap)
@@ -88,10 +96,7 @@ Public Class ResultScreenTests
     Public Sub ResultsShowTheRateAndARowPerStandard()
         Ui.Run(Sub()
                    Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
-                   menu.Exam = MarkedRound1()
-                   menu.ChangeForm(menu, GetType(velrovikResult))
-
-                   Dim result As velrovikResult = Ui.DefaultForm(Of velrovikResult)()
+                   Dim result As velrovikResult = ShowMarkedResults()
                    Assert.True(result.Visible)
                    ' The program runs on: a failing Load would end it, closing the start menu.
                    Assert.False(menu.IsDisposed)
@@ -115,10 +120,7 @@ Public Class ResultScreenTests
     <Fact>
     Public Sub CaseButtonOpensThatCasesAnswer()
         Ui.Run(Sub()
-                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
-                   menu.Exam = MarkedRound1()
-                   menu.ChangeForm(menu, GetType(velrovikResult))
-                   Dim result As velrovikResult = Ui.DefaultForm(Of velrovikResult)()
+                   Dim result As velrovikResult = ShowMarkedResults()
 
                    ' Question 2's second case.
                    Dim quest As ucResultQuest = Find(Of Panel)(result, "pnlQuestList1").Controls.OfType(Of ucResultQuest)().Single(Function(q) q.QuestIndex = 1)
