@@ -2,18 +2,21 @@ Public Class Q1_06
     Inherits clsWordQuest
 
     Private _TmpViewType As Microsoft.Office.Interop.Word.WdViewType
+    Private _TmpRevisionsMode As Microsoft.Office.Interop.Word.WdRevisionsMode
     ''' <summary>
-    ''' The view type is saved here and put back in BeforeClose.
+    ''' The view type and the revisions mode are saved here and put back in BeforeClose.
     ''' </summary>
     Public Overrides Sub AfterLoad()
 
         _TmpViewType = _Word.App.ActiveWindow.View.Type
+        _TmpRevisionsMode = _Word.App.ActiveWindow.View.RevisionsMode
         _Word.App.ActiveWindow.View.RevisionsMode = Microsoft.Office.Interop.Word.WdRevisionsMode.wdMixedRevisions
         MyBase.AfterLoad()
     End Sub
 
     Public Overrides Sub BeforeClose()
         _Word.App.ActiveWindow.View.Type = _TmpViewType
+        _Word.App.ActiveWindow.View.RevisionsMode = _TmpRevisionsMode
         MyBase.BeforeClose()
     End Sub
 

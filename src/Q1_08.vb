@@ -119,7 +119,7 @@ Public Class Q1_08
                     Result.AddResult(True)
                 End If
                 If Not IsNothing(TmpFooterNode) Then
-                    Dim EmptyRefTarget As XmlNode = TmpFooterNode.SelectSingleNode("//pkg:xmlData/w:ftr", _
+                    Dim EmptyRefTarget As XmlNode = TmpFooterNode.SelectSingleNode("./pkg:xmlData/w:ftr", _
                                                             [NameSpace])
                     ' A child that is not a paragraph, or a paragraph with text, fails the check.
                     ' An all-empty footer adds no result.

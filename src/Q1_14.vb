@@ -5,19 +5,23 @@ Public Class Q1_14
     Inherits clsWordQuest
 #Region "Property"
     Dim _TmpViewType As word.WdViewType
+    Dim _TmpRevisionsMode As word.WdRevisionsMode
 
 #End Region
 #Region "Event"
     ''' <summary>
-    ''' Saves the current view type for BeforeClose and shows revisions inline while the task runs.
+    ''' Saves the current view type and revisions mode for BeforeClose and shows revisions inline
+    ''' while the task runs.
     ''' </summary>
     Public Overrides Sub AfterLoad()
         Me._TmpViewType = _Word.App.ActiveWindow.View.Type
+        Me._TmpRevisionsMode = _Word.App.ActiveWindow.View.RevisionsMode
         _Word.App.ActiveWindow.View.RevisionsMode = word.WdRevisionsMode.wdInLineRevisions
         MyBase.AfterLoad()
     End Sub
     Public Overrides Sub BeforeClose()
         _Word.App.ActiveWindow.View.Type = Me._TmpViewType
+        _Word.App.ActiveWindow.View.RevisionsMode = Me._TmpRevisionsMode
         MyBase.BeforeClose()
     End Sub
 #End Region

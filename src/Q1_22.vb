@@ -44,6 +44,7 @@ Public Class Q1_22
         Dim Result As New clsResult
         Try
             Dim AutoKey As String = ""
+            Dim IsUnprotected As Boolean = False
             Dim xDoc As New System.Xml.XmlDocument
             xDoc.XmlResolver = Nothing
             xDoc.LoadXml(_Word.App.ActiveDocument.WordOpenXML)
@@ -51,16 +52,17 @@ Public Class Q1_22
             ' depends on the exact order and spacing of the attributes.
             If xDoc.InnerXml.IndexOf("<w:documentProtection w:edit=""comments"" w:enforcement=""1""") >= 0 Then
                 _Word.App.ActiveDocument.Unprotect(AutoKey)
+                IsUnprotected = True
                 Result.AddResult(Not _Word.App.ActiveDocument.EnforceStyle)
                 Result.AddResult(_Word.App.ActiveDocument.ProtectionType = Word.WdProtectionType.wdNoProtection)
             Else
                 Result.AddResult(False)
             End If
 
-            ' The checks above needed Unprotect. Comments-only protection is applied again only
-            ' when all of them passed.
-            If Result.IsRight Then
-                _Word.App.ActiveDocument.Protect(Word.WdProtectionType.wdAllowOnlyComments, False, AutoKey, False, False)
+            ' The checks above needed Unprotect. Comments-only protection is applied again, with the
+            ' style enforcement as the learner left it, whenever it was removed.
+            If IsUnprotected Then
+                _Word.App.ActiveDocument.Protect(Word.WdProtectionType.wdAllowOnlyComments, False, AutoKey, False, _Word.App.ActiveDocument.EnforceStyle)
             End If
         Catch ex As Exception
             Result.AddResult(False)

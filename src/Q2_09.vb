@@ -2,14 +2,16 @@ Public Class Q2_09
     Inherits clsWordQuest
 
     Private _TmpViewType As Microsoft.Office.Interop.Word.WdViewType
+    Private _TmpRevisionsMode As Microsoft.Office.Interop.Word.WdRevisionsMode
     Private _TmpDisplayRulers As Boolean
 
     ''' <summary>
-    ''' Saves the view type and ruler display so that BeforeClose can put them back before the base
+    ''' Saves the view type, revisions mode and ruler display so that BeforeClose can put them back before the base
     ''' class closes.
     ''' </summary>
     Public Overrides Sub AfterLoad()
         _TmpViewType = _Word.App.ActiveWindow.View.Type
+        _TmpRevisionsMode = _Word.App.ActiveWindow.View.RevisionsMode
         _Word.App.ActiveWindow.View.RevisionsMode = 0
         _TmpDisplayRulers = _Word.App.ActiveWindow.DisplayRulers
         _Word.App.ActiveWindow.DisplayRulers = False
@@ -22,6 +24,7 @@ Public Class Q2_09
 
         _Word.App.ActiveWindow.DisplayRulers = _TmpDisplayRulers
         _Word.App.ActiveWindow.View.Type = _TmpViewType
+        _Word.App.ActiveWindow.View.RevisionsMode = _TmpRevisionsMode
         MyBase.BeforeClose()
 
     End Sub

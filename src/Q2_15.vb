@@ -2,11 +2,13 @@ Public Class Q2_15
     Inherits clsWordQuest
 
     Private _TmpViewType As Microsoft.Office.Interop.Word.WdViewType
+    Private _TmpRevisionsMode As Microsoft.Office.Interop.Word.WdRevisionsMode
 
     Public Overrides Sub AfterLoad()
 
         _TmpViewType = _Word.App.ActiveWindow.View.Type
-        ' Only the view type is saved here and put back in BeforeClose.
+        ' The view type and the revisions mode are saved here and put back in BeforeClose.
+        _TmpRevisionsMode = _Word.App.ActiveWindow.View.RevisionsMode
         _Word.App.ActiveWindow.View.RevisionsMode = 1
 
         MyBase.AfterLoad()
@@ -15,6 +17,7 @@ Public Class Q2_15
     Public Overrides Sub BeforeClose()
 
         _Word.App.ActiveWindow.View.Type = _TmpViewType
+        _Word.App.ActiveWindow.View.RevisionsMode = _TmpRevisionsMode
 
         MyBase.BeforeClose()
     End Sub

@@ -36,10 +36,9 @@ Public Class Q3_05
                         tmpres.AddResult(sizeNode.Attributes("w:val").Value = "28")
 
                         tmpres.AddResult(colorNode.Attributes("w:val").Value = "D2DFEE")
-                        ' A run without a themeColor or themeTint attribute throws here, which
-                        ' fails the whole mark.
-                        tmpres.AddResult(colorNode.Attributes("w:themeColor").Value = "accent1")
-                        tmpres.AddResult(colorNode.Attributes("w:themeTint").Value = "40")
+                        ' A run without a themeColor or themeTint attribute fails this run only.
+                        tmpres.AddResult(colorNode.Attributes("w:themeColor")?.Value = "accent1")
+                        tmpres.AddResult(colorNode.Attributes("w:themeTint")?.Value = "40")
 
                         If tmpres.IsRight Then
                             optSet = True

@@ -51,8 +51,9 @@ Public Class Q3_13
             Dim paragraph11 = _Word.App.ActiveDocument.Paragraphs(11).Range
             Result.AddResult(paragraph11.ListFormat.ListType = Word.WdListType.wdListNoNumbering)
 
-            Dim paragraph18 = _Word.App.ActiveDocument.Paragraphs(18).Range
-            Result.AddResult(paragraph18.ListFormat.ListType <> Word.WdListType.wdListNoNumbering)
+            ' Paragraph 19, just below the list, must stay unbulleted too.
+            Dim paragraph19 = _Word.App.ActiveDocument.Paragraphs(19).Range
+            Result.AddResult(paragraph19.ListFormat.ListType = Word.WdListType.wdListNoNumbering)
 
         Catch Ex As Exception
             Result.AddResult(False)

@@ -12,13 +12,18 @@ Public Class Q4_01
 
     ''' <summary>
     ''' The previous revisions mode is kept in _TmpRevisionsMode before it is switched to
-    ''' inline.
+    ''' inline, and put back in BeforeClose.
     ''' </summary>
     Public Overrides Sub AfterLoad()
         '変更履歴モード
         _TmpRevisionsMode = _Word.App.ActiveWindow.View.RevisionsMode
         _Word.App.ActiveWindow.View.RevisionsMode = Word.WdRevisionsMode.wdInLineRevisions
         MyBase.AfterLoad()
+    End Sub
+
+    Public Overrides Sub BeforeClose()
+        _Word.App.ActiveWindow.View.RevisionsMode = _TmpRevisionsMode
+        MyBase.BeforeClose()
     End Sub
 
     '[1]オートコレクトの例外設定

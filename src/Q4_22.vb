@@ -29,9 +29,9 @@ Public Class Q4_22
                 ' 5-character ranges must be fully bold and their surroundings fully plain.
                 res.AddResult(.Range(39, 44).Bold = -1)
                 res.AddResult(.Range(139, 144).Bold = -1)
-                res.AddResult(.Range(37, 38).Bold = 0)
-                res.AddResult(.Range(45, 138).Bold = 0)
-                res.AddResult(.Range(145, 146).Bold = 0)
+                res.AddResult(.Range(38, 39).Bold = 0)
+                res.AddResult(.Range(44, 139).Bold = 0)
+                res.AddResult(.Range(144, 145).Bold = 0)
             End With
         Catch ex As Exception
             res.AddResult(False)

@@ -164,18 +164,21 @@ Public Class Round1MarkingTests
         Using bench As New QuestBench(1)
             Dim doc As Word.Document = bench.Open(8)
             ' Only the even-page footer is set: the built-in footer's table with the PAGE field and
-            ' the company name, in a row of the section's session (rsid).
+            ' the company name, in a row of the section's session (rsid). The default footer,
+            ' footer2.xml, stands after it in the package and holds an empty paragraph.
             doc.WordOpenXML = NamedPackage(
                 "/word/document.xml",
                 "<w:document><w:body>" &
                 "<w:p><w:r><w:drawing><wp:inline><a:graphic><a:graphicData><pic:pic><pic:spPr><a:xfrm rot='600000'/></pic:spPr></pic:pic></a:graphicData></a:graphic></wp:inline></w:drawing></w:r></w:p>" &
-                "<w:sectPr w:rsidSect='00A1B2C3'><w:footerReference w:type='even'/></w:sectPr></w:body></w:document>",
+                "<w:sectPr w:rsidSect='00A1B2C3'><w:footerReference w:type='even'/><w:footerReference w:type='default' r:id='rId9'/></w:sectPr></w:body></w:document>",
+                "/word/_rels/document.xml.rels", "<Relationships><Relationship Id='rId9' Target='footer2.xml'/></Relationships>",
                 "/word/settings.xml", "<w:settings><w:evenAndOddHeaders/></w:settings>",
                 "/word/footer1.xml",
                 "<w:ftr><w:tbl><w:tblPr><w:tblLook w:val='04A0' w:firstRow='1' w:lastRow='0' w:firstColumn='1' w:lastColumn='0' w:noHBand='0' w:noVBand='1'/></w:tblPr>" &
                 "<w:tr w:rsidR='00A1B2C3'><w:tc><w:tcPr><w:shd w:val='clear' w:color='auto' w:fill='943634' w:themeFill='accent2' w:themeFillShade='BF'/></w:tcPr>" &
                 "<w:p><w:pPr><w:rPr><w:b/><w:bCs/><w:color w:val='FFFFFF' w:themeColor='background1'/></w:rPr></w:pPr><w:r><w:instrText>PAGE   \* MERGEFORMAT</w:instrText></w:r></w:p></w:tc>" &
-                "<w:tc><w:p><w:pPr><w:pStyle w:val='a5'/></w:pPr><w:sdt><w:sdtContent><w:r><w:t>サンプル出版</w:t></w:r></w:sdtContent></w:sdt></w:p></w:tc></w:tr></w:tbl></w:ftr>")
+                "<w:tc><w:p><w:pPr><w:pStyle w:val='a5'/></w:pPr><w:sdt><w:sdtContent><w:r><w:t>サンプル出版</w:t></w:r></w:sdtContent></w:sdt></w:p></w:tc></w:tr></w:tbl></w:ftr>",
+                "/word/footer2.xml", "<w:ftr><w:p/></w:ftr>")
             _Registry.SetValue(_ClipArtKey, "SearchString", "会議", RegistryValueKind.String)
             _Registry.SetValue(_ClipArtKey, "Online", 2, RegistryValueKind.DWord)
             Dim picture As New Word.InlineShape

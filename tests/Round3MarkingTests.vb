@@ -240,7 +240,7 @@ Public Class Round3MarkingTests
     Public Sub ListBulletedAndMarginsSet_Q3_13()
         Using bench As New QuestBench(3)
             Dim doc = bench.Open(13)
-            Dim ps = Paras(doc, 18)
+            Dim ps = Paras(doc, 19)
             Dim items() As String = {"日時：平成24年1月14日（土）～15日（日）", "集合：1月14日（土）7時30分　本社ビル入り口前",
                                      "交通：貸し切りバス（XXX観光株式会社）", "行き先：犬崎温泉郷", "宿泊先：犬崎温泉　ゆとりの宿「桔梗」",
                                      "スキー場：犬崎みはらしスキー場", "観光：明治文化村・ワールドランド"}
