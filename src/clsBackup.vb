@@ -202,7 +202,7 @@ Public Class clsBackup
             xmlDoc.Save(_FilePath)
 
 
-        Catch ex As XmlException
+        Catch ex As Exception
             Console.WriteLine(ex.Message)
             ret = False
         End Try

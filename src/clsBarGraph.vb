@@ -84,7 +84,9 @@ Public Class clsBarGraph
     ''' <remarks></remarks>
     Public Sub WriteGraph(ByVal rate As Integer)
         ' キャンバスにバッファするビットマップを作成
+        Dim oldImage As Image = _Canvas.Image
         _Canvas.Image = New Bitmap(_Canvas.Size.Width, _Canvas.Size.Height)
+        If Not IsNothing(oldImage) Then oldImage.Dispose()
 
         ' バッファを操作するGraphicsオブジェクト
         Dim g As Graphics

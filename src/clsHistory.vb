@@ -290,12 +290,13 @@ Public Class clsHistory
             Me.ExamList.Items.Add(examKey, examSortWork.Items(examKey))
         Next
 
-        ' sortData is not cleared between exams. A startDate that occurs under two exam numbers
-        ' makes Add throw.
+        ' sortData is cleared for each exam, so a startDate that occurs under two exam numbers is
+        ' sorted in each.
         Dim sortData As Dictionary(Of String, clsData) = New Dictionary(Of String, clsData)
 
         For Each examKey As String In Me.ExamList.Items.Keys
             key.Clear()
+            sortData.Clear()
 
             For Each startDate As String In ExamList.Items(examKey).Keys
                 key.Add(startDate)

@@ -48,7 +48,9 @@ Public Class clsRadarChart
     ''' </summary>
     ''' <param name="rateList">値配列</param>
     Public Sub WriteChart(ByVal rateList As Integer())
+        Dim oldImage As Image = _Canvas.Image
         _Canvas.Image = New Bitmap(_Canvas.Width, _Canvas.Height)
+        If Not IsNothing(oldImage) Then oldImage.Dispose()
         Dim g As Graphics = Graphics.FromImage(_Canvas.Image)
         g.SmoothingMode = SmoothingMode.AntiAlias
         g.Clear(BackgroundColor)

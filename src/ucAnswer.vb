@@ -119,9 +119,9 @@ Public Class ucAnswer
 
     Public Function NextStep() As Boolean
         If CanNext() Then
-            ' While timPlay counts the pause after narration, the manual step is skipped but True
-            ' is still returned, since the tick advances anyway.
-            If Not timPlay.Enabled Then
+            ' While auto-play's timPlay counts the pause after narration, the manual step is skipped
+            ' but True is still returned, since the tick advances anyway.
+            If Not timPlay.Enabled Or Not _IsAutoPlay Then
                 _AnswerStep += 1
                 Me._Play()
             End If
@@ -157,13 +157,20 @@ Public Class ucAnswer
             If _AnswerStepQuantity > _AnswerStep Then
                 imgFilePath = Me._GetImageFilePath
                 If System.IO.File.Exists(imgFilePath) Then
+                    Dim oldImage As Image = picAnswer.Image
                     picAnswer.Image = Image.FromFile(imgFilePath)
+                    If Not IsNothing(oldImage) Then oldImage.Dispose()
 
                     If IsSound Then
                         If _AnswerStepQuantity > 0 Then
                             sndFilePath = Me._GetSoundFilePath
                             If System.IO.File.Exists(sndFilePath) Then
                                 wmpAnswer.URL = sndFilePath
+                            Else
+                                ' A step with no narration stays as long as a silent one.
+                                timSoundOff.Enabled = False
+                                timSoundOff.Interval = 4000
+                                timSoundOff.Enabled = True
                             End If
                         End If
                     Else

@@ -169,11 +169,15 @@ Public Class ucResultQuest
 
     Private Sub lblQuestName_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblQuestName.MouseEnter
         ' OR-ing in Bold keeps the designer's Underline style.
+        Dim oldFont As Font = lblQuestName.Font
         lblQuestName.Font = New Font(lblQuestName.Font.FontFamily, lblQuestName.Font.Size, lblQuestName.Font.Style Or FontStyle.Bold)
+        oldFont.Dispose()
     End Sub
 
     Private Sub lblQuestName_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblQuestName.MouseLeave
+        Dim oldFont As Font = lblQuestName.Font
         lblQuestName.Font = New Font(lblQuestName.Font.FontFamily, lblQuestName.Font.Size, lblQuestName.Font.Style And Not FontStyle.Bold)
+        oldFont.Dispose()
         _HelpToolTip.Hide(Me.ParentForm)
     End Sub
 

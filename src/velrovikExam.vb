@@ -188,13 +188,13 @@ Public Class velrovikExam
 
     Private Sub _QuestEnd()
         Try
-            ' IsWindow returns 0 once the office window is gone. In that case the whole step is
-            ' skipped, and the bookmark is not saved either. The outer Try discards any error.
-            If clsWinApi.IsWindow(_OfcApp.Hwnd) <> 0 Then
+            '1. ブックマークをデータクラスに格納
+            '-------------------------------------------------------------------
+            _NowQuest.BookMark = Me.pcpBookMark.Checked
 
-                '1. ブックマークをデータクラスに格納
-                '-------------------------------------------------------------------
-                _NowQuest.BookMark = Me.pcpBookMark.Checked
+            ' IsWindow returns 0 once the office window is gone. In that case closing the file is
+            ' skipped; the bookmark is already saved. The outer Try discards any error.
+            If clsWinApi.IsWindow(_OfcApp.Hwnd) <> 0 Then
 
                 '2. ファイルのクローズ処理
                 '-------------------------------------------------------------------

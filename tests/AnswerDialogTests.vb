@@ -67,4 +67,20 @@ Public Class AnswerDialogTests
                              Assert.Equal("2-2", Showing(dlg))
                          End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AutoPlayRunsOnPastAStepWithNoNarration()
+        ' Narration is optional: a step without its file stays as long as a silent step, 4 s.
+        Dim sound As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "1", "answerfiles", "sounds", "1-01-1-99.mp3")
+        File.Move(sound, sound & ".away")
+        Try
+            WithRound1Answer(Sub(dlg)
+                                 Assert.Equal("1-1", Showing(dlg))
+                                 Ui.Pump(4500)
+                                 Assert.Equal("2-1", Showing(dlg))
+                             End Sub)
+        Finally
+            File.Move(sound & ".away", sound)
+        End Try
+    End Sub
 End Class

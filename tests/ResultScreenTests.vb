@@ -178,6 +178,24 @@ Public Class ResultScreenTests
         Assert.DoesNotContain(saved.ExamList.Items.Values.SelectMany(Function(d) d.Values), Function(d) CDate(d.StartDate) = exam.StartDate)
     End Sub
 
+    <Fact>
+    Public Sub HistoryReadsAttemptsOfTwoRoundsThatShareAStartDate()
+        Dim round2 As New clsExam
+        Assert.True(round2.SetQuest(2))
+        round2.StartDate = AttemptDate
+        clsHistory.WriteDataXml(MarkedRound1())
+        clsHistory.WriteDataXml(round2)
+        Try
+            Dim saved As New clsHistory
+            Assert.True(saved.ReadListXml())
+            Dim key As String = AttemptDate.ToString("yyyy/MM/dd HH:mm:ss")
+            Assert.True(saved.ExamList.Items("01").ContainsKey(key))
+            Assert.True(saved.ExamList.Items("02").ContainsKey(key))
+        Finally
+            clsHistory.DeleteExamXml(AttemptDate.ToString("yyyy/MM/dd HH:mm:ss"))
+        End Try
+    End Sub
+
     Private Shared Function Rows(ByVal history As velrovikHistory) As IEnumerable(Of ucResultExam)
         Return Find(Of Panel)(history, "pnlResultList").Controls.OfType(Of ucResultExam)()
     End Function
