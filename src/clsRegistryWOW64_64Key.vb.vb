@@ -48,14 +48,16 @@ Public Class clsRegistryWOW64_64Key
 	End Enum
 	
 	'Declare functions:
-	Private Declare Function RegCreateKeyEx Lib "advapi32" Alias "RegCreateKeyExA" (ByVal hKey As HKeyConstants, ByVal lpSubKey As String, ByVal Reserved As Integer, ByVal lpClass As String, ByVal dwOptions As Integer, ByVal samDesired As Integer, ByVal lpSecurityAttributes As SECURITY_ATTRIBUTES, ByVal phkResult As Integer, ByRef lpdwDisposition As Integer) As Integer
+	Private Declare Function RegCreateKeyEx Lib "advapi32" Alias "RegCreateKeyExA" (ByVal hKey As HKeyConstants, ByVal lpSubKey As String, ByVal Reserved As Integer, ByVal lpClass As String, ByVal dwOptions As Integer, ByVal samDesired As Integer, ByRef lpSecurityAttributes As SECURITY_ATTRIBUTES, ByRef phkResult As IntPtr, ByRef lpdwDisposition As Integer) As Integer
 	''' <summary>
 	''' The A aliases are the ANSI entry points, so key names and strings pass through the system
 	''' code page.
 	''' </summary>
-	Private Declare Function RegSetValueEx Lib "advapi32" Alias "RegSetValueExA" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.AnsiBStr)> ByRef szData As String, ByVal cbData As Integer) As Integer
+	Private Declare Function RegSetValueEx Lib "advapi32" Alias "RegSetValueExA" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByVal szData As String, ByVal cbData As Integer) As Integer
+	Private Declare Function RegSetValueEx Lib "advapi32" Alias "RegSetValueExA" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByRef lpData As Integer, ByVal cbData As Integer) As Integer
 	Private Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Integer, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As IntPtr) As Integer
-	Private Declare Function RegQueryValueEx Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lptype As Integer, ByVal lpData As Integer, ByRef lpcbData As Integer) As Integer
+	Private Declare Function RegQueryValueEx Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lptype As Integer, ByVal lpData As IntPtr, ByRef lpcbData As Integer) As Integer
+	Private Declare Function RegQueryValueEx Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lptype As Integer, ByRef lpData As Integer, ByRef lpcbData As Integer) As Integer
 	Private Declare Function RegCloseKey Lib "advapi32" (ByVal hKey As IntPtr) As Integer
 	
 	'32ビット環境の場合レジストリ 64決裂は取得できない為
@@ -83,18 +85,18 @@ Public Class clsRegistryWOW64_64Key
         Dim securityAttributes As SECURITY_ATTRIBUTES
 		
 		'Create/Open a key
-		statusCode = RegCreateKeyEx(hKey, subKey, 0, "", REG_OPTION_NON_VOLATILE, KEY_ALL_ACCESS Or RegWow64Options.KEY_WOW64_64KEY, securityAttributes, statusCode, 0)
+		statusCode = RegCreateKeyEx(hKey, subKey, 0, "", REG_OPTION_NON_VOLATILE, KEY_ALL_ACCESS Or RegWow64Options.KEY_WOW64_64KEY, securityAttributes, hResult, 0)
 		
 		If statusCode = ERROR_SUCCESS Then
 			If regType = RegTypeConstants.REG_DWORD Then
 				'Set/Create an integer value
 				numValue = CType(varValue, Integer)
-				statusCode = RegSetValueEx(hResult, valName, 0, RegTypeConstants.REG_DWORD, CType(numValue, String), Len(numValue))
+				statusCode = RegSetValueEx(hResult, valName, 0, RegTypeConstants.REG_DWORD, numValue, Len(numValue))
 				ResultOK = CBool(statusCode = ERROR_SUCCESS)
 			ElseIf regType = RegTypeConstants.REG_SZ Then 
 				'Set/Create a string value
 				strValue = CType(varValue, String)
-				statusCode = RegSetValueEx(hResult, valName, 0, RegTypeConstants.REG_SZ, strValue, System.Text.Encoding.Unicode.GetBytes(strValue).Length + 1)
+				statusCode = RegSetValueEx(hResult, valName, 0, RegTypeConstants.REG_SZ, strValue, System.Text.Encoding.Default.GetBytes(strValue).Length + 1)
 				ResultOK = CBool(statusCode = ERROR_SUCCESS)
 			End If
 			'Close key
@@ -151,16 +153,18 @@ Public Class clsRegistryWOW64_64Key
 					For byteLoopVariable = 0 To byData.Length - 1
 						byData(byteLoopVariable) = 0
 					Next 
-					statusCode = RegQueryValueEx(hResult, valName, 0, RegTypeConstants.REG_SZ, gcData.AddrOfPinnedObject.ToInt32, byData.Length)
+					' The last byte is kept out of the API's reach, so a null always ends the text.
+					statusCode = RegQueryValueEx(hResult, valName, 0, RegTypeConstants.REG_SZ, gcData.AddrOfPinnedObject, byData.Length - 1)
+					gcData.Free()
 					
 					If statusCode = ERROR_SUCCESS Then
 						
 						'Get null-terminated string
 						strData = Space(256)
 						
-						' Text up to the first null is returned; with no null, Substring throws
-						' and the Catch returns defaultValue.
-						strData = System.Text.Encoding.UTF8.GetString(byData)
+						' Text up to the first null is returned, read in the system code page that
+						' the ANSI API writes.
+						strData = System.Text.Encoding.Default.GetString(byData)
 						'Trim any null bytes - we want them as VB will not display them in it's output resulting in total stuff-up
 						RegGetValue = strData.Substring(0, strData.IndexOf(vbNullChar))
 					End If
