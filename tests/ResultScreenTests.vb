@@ -185,14 +185,14 @@ Public Class ResultScreenTests
         round2.StartDate = AttemptDate
         clsHistory.WriteDataXml(MarkedRound1())
         clsHistory.WriteDataXml(round2)
+        Dim key As String = AttemptDate.ToString("yyyy/MM/dd HH:mm:ss")
         Try
             Dim saved As New clsHistory
             Assert.True(saved.ReadListXml())
-            Dim key As String = AttemptDate.ToString("yyyy/MM/dd HH:mm:ss")
             Assert.True(saved.ExamList.Items("01").ContainsKey(key))
             Assert.True(saved.ExamList.Items("02").ContainsKey(key))
         Finally
-            clsHistory.DeleteExamXml(AttemptDate.ToString("yyyy/MM/dd HH:mm:ss"))
+            clsHistory.DeleteExamXml(key)
         End Try
     End Sub
 

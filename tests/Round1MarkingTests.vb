@@ -163,9 +163,9 @@ Public Class Round1MarkingTests
     Public Sub EvenPageFooterAndRotatedClipArt_Q1_08()
         Using bench As New QuestBench(1)
             Dim doc As Word.Document = bench.Open(8)
-            ' Only the even-page footer is set: the built-in footer's table with the PAGE field and
-            ' the company name, in a row of the section's session (rsid). The default footer,
-            ' footer2.xml, stands after it in the package and holds an empty paragraph.
+            ' The even-page footer holds the built-in footer's table with the PAGE field and the
+            ' company name, in a row of the section's session (rsid). The default footer,
+            ' footer2.xml, stands after it in the package and holds only an empty paragraph.
             doc.WordOpenXML = NamedPackage(
                 "/word/document.xml",
                 "<w:document><w:body>" &
