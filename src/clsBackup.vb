@@ -120,10 +120,10 @@ Public Class clsBackup
         Return ret
     End Function
 
-    Public Function ReadBackupReviewModeXml() As velrovikExam.ReviewModes
-        Dim ret As velrovikExam.ReviewModes
+    Public Function ReadBackupReviewModeXml() As frmExam.ReviewModes
+        Dim ret As frmExam.ReviewModes
 
-        If IsNothing(xmlDoc) Then Return velrovikExam.ReviewModes.None
+        If IsNothing(xmlDoc) Then Return frmExam.ReviewModes.None
 
         Try
             Dim rootNode As XmlNode
@@ -133,11 +133,11 @@ Public Class clsBackup
             containerListRoot = rootNode("questContainer")
 
             ' Stored as the integer value of the enum, as written at 460.
-            ret = CType(CInt(containerListRoot.Attributes.GetNamedItem("reviewMode").Value), velrovikExam.ReviewModes)
+            ret = CType(CInt(containerListRoot.Attributes.GetNamedItem("reviewMode").Value), frmExam.ReviewModes)
 
         Catch ex As System.Xml.XmlException
             Console.WriteLine(ex.Message)
-            Return velrovikExam.ReviewModes.None
+            Return frmExam.ReviewModes.None
         End Try
 
         Return ret
@@ -151,7 +151,7 @@ Public Class clsBackup
     ''' </summary>
     ''' <remarks></remarks>
     Public Function WriteBackupXml(ByVal exam As clsExam, ByVal questContainerList As List(Of clsExamQuestContainer),
-                                ByVal reviewMode As velrovikExam.ReviewModes) As Boolean
+                                ByVal reviewMode As frmExam.ReviewModes) As Boolean
         Dim ret As Boolean = True
 
         ' If the file failed to load, nothing is written.

@@ -1,5 +1,5 @@
 Public Class dlgAnswer
-    Private _StartMenu As velrovikStartMenu
+    Private _StartMenu As frmStartMenu
     Protected _IsOneQuest As Boolean = False
     Protected _QuestList() As ucAnswerQuest
     Private _ActiveQuestIndex As Integer = 0
@@ -18,7 +18,7 @@ Public Class dlgAnswer
         _IsOneQuest = isOneQuest
         ' Exam data is read from the start menu in _MakeQuest on Load, so it must be set before
         ' this dialog is shown.
-        _StartMenu = My.Forms.velrovikStartMenu
+        _StartMenu = My.Forms.frmStartMenu
 
         Me.Text = clsMos.AppConstName
         pnlFooter.BackgroundImage = clsCommon.GetImageFromFile("bg_footer.png")

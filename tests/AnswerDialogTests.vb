@@ -12,7 +12,7 @@ Public Class AnswerDialogTests
     ''' <summary>Picks round 1 on the start menu and opens its answer animation with act run on it.</summary>
     Private Shared Sub WithRound1Answer(ByVal act As Action(Of dlgAnswer))
         Ui.Run(Sub()
-                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+                   Dim menu As frmStartMenu = Ui.DefaultForm(Of frmStartMenu)()
                    Dim button As ucPictureCheckboxPanel = CType(Ui.GetPrivate(menu, "pcpExam01"), ucPictureCheckboxPanel)
                    button.Checked = True
                    Ui.CallPrivate(menu, "pcpExam_MouseUp", button, Nothing)

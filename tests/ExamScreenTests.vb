@@ -1,14 +1,14 @@
 Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>
-''' The exam screen (velrovikExam) run as the start menu and the results screen start it, with Word's
+''' The exam screen (frmExam) run as the start menu and the results screen start it, with Word's
 ''' stand-in: Next, Skip, Reset and Exit, the backup and its resume, review mode, and Word's area.
 ''' </summary>
 Public Class ExamScreenTests
     Implements IDisposable
 
-    Private _Menu As velrovikStartMenu
-    Private ReadOnly _Screens As New List(Of velrovikExam)
+    Private _Menu As frmStartMenu
+    Private ReadOnly _Screens As New List(Of frmExam)
     Private ReadOnly _HistoryFile As String = CStr(Ui.GetPrivate(New clsHistory, "_FilePath"))
     Private ReadOnly _HadHistory As Boolean = File.Exists(_HistoryFile)
     Private ReadOnly _HistoryDates As New List(Of String)
@@ -16,7 +16,7 @@ Public Class ExamScreenTests
     Public Sub New()
         clsBackup.DeleteBackupXml()
         Ui.Run(Sub()
-                   _Menu = Ui.DefaultForm(Of velrovikStartMenu)()
+                   _Menu = Ui.DefaultForm(Of frmStartMenu)()
                    Assert.True(_Menu.StudyFolder.Open())
                    _Menu.Exam = New clsExam
                    Assert.True(_Menu.Exam.SetQuest(1))
@@ -25,7 +25,7 @@ Public Class ExamScreenTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Ui.Run(Sub()
-                   For Each screen As velrovikExam In _Screens
+                   For Each screen As frmExam In _Screens
                        _Word(screen).CloseOffice()
                    Next
                    _Menu.StudyFolder.Close()
@@ -42,24 +42,24 @@ Public Class ExamScreenTests
     End Sub
 
     ''' <summary>Shows the exam screen in that mode as the start menu and the results screen do.</summary>
-    Private Function _Show(ByVal mode As velrovikExam.ReviewModes) As velrovikExam
-        Dim screen As velrovikExam = Ui.DefaultForm(Of velrovikExam)()
+    Private Function _Show(ByVal mode As frmExam.ReviewModes) As frmExam
+        Dim screen As frmExam = Ui.DefaultForm(Of frmExam)()
         _Screens.Add(screen)
         screen.ReviewMode = mode
-        _Menu.ChangeForm(_Menu, GetType(velrovikExam))
+        _Menu.ChangeForm(_Menu, GetType(frmExam))
         Assert.True(screen.Visible)
         Return screen
     End Function
 
-    Private Shared Function _Word(ByVal screen As velrovikExam) As clsWordWindow
+    Private Shared Function _Word(ByVal screen As frmExam) As clsWordWindow
         Return CType(Ui.GetPrivate(screen, "_OfcApp"), clsWordWindow)
     End Function
 
-    Private Shared Function _Queue(ByVal screen As velrovikExam) As List(Of clsExamQuestContainer)
+    Private Shared Function _Queue(ByVal screen As frmExam) As List(Of clsExamQuestContainer)
         Return CType(Ui.GetPrivate(screen, "_QuestContainerList"), List(Of clsExamQuestContainer))
     End Function
 
-    Private Shared Sub _Click(ByVal screen As velrovikExam, ByVal button As String)
+    Private Shared Sub _Click(ByVal screen As frmExam, ByVal button As String)
         Ui.CallPrivate(screen, button & "_Click", screen, EventArgs.Empty)
     End Sub
 
@@ -67,7 +67,7 @@ Public Class ExamScreenTests
     Public Sub ExitMarksTheCurrentQuestionCountsTheRestMissedWritesHistoryAndOpensTheResults()
         Ui.Run(Sub()
                    Dim exam As clsExam = _Menu.Exam
-                   Dim screen As velrovikExam = _Show(velrovikExam.ReviewModes.None)
+                   Dim screen As frmExam = _Show(frmExam.ReviewModes.None)
                    _HistoryDates.Add(exam.StartDate.ToString("yyyy/MM/dd HH:mm:ss"))
                    _Click(screen, "pbpNext")
 
@@ -89,7 +89,7 @@ Public Class ExamScreenTests
                    Assert.Equal(CInt(exam.GetAnswerRate()), history.ExamList.Items("01")(_HistoryDates(0)).Rate)
                    Assert.False(clsBackup.IsExist())
                    Assert.True(screen.IsDisposed)
-                   Assert.True(Ui.DefaultForm(Of velrovikResult)().Visible)
+                   Assert.True(Ui.DefaultForm(Of frmResult)().Visible)
                End Sub)
     End Sub
 
@@ -100,7 +100,7 @@ Public Class ExamScreenTests
                    Dim exam As clsExam = _Menu.Exam
                    exam.QuestList(3).Check = True
                    exam.QuestList(9).Check = True
-                   Dim screen As velrovikExam = _Show(velrovikExam.ReviewModes.CheckOn)
+                   Dim screen As frmExam = _Show(frmExam.ReviewModes.CheckOn)
                    Dim queue As List(Of clsExamQuestContainer) = _Queue(screen)
                    Assert.Equal({exam.QuestList(3), exam.QuestList(9)}, queue.Select(Function(c) c.ExamQuest))
 
@@ -130,7 +130,7 @@ Public Class ExamScreenTests
     <Fact>
     Public Sub AnExamResumedFromTheBackupGoesOnAtTheSavedQuestion()
         Ui.Run(Sub()
-                   Dim screen As velrovikExam = _Show(velrovikExam.ReviewModes.None)
+                   Dim screen As frmExam = _Show(frmExam.ReviewModes.None)
                    Dim startDate As String = _Menu.Exam.StartDate.ToString("yyyy/MM/dd HH:mm:ss")
                    _Click(screen, "pbpNext")
                    Ui.Answer(DialogResult.Yes)
@@ -140,9 +140,9 @@ Public Class ExamScreenTests
                    screen.Dispose()
                    Assert.True(clsBackup.IsExist())
 
-                   ' As velrovikStartMenu_Shown does at the next start.
+                   ' As frmStartMenu_Shown does at the next start.
                    _Menu.Exam = New clsBackup().ReadBackupXml()
-                   Dim resumed As velrovikExam = Ui.DefaultForm(Of velrovikExam)()
+                   Dim resumed As frmExam = Ui.DefaultForm(Of frmExam)()
                    _Screens.Add(resumed)
                    resumed.Show()
 
@@ -168,7 +168,7 @@ Public Class ExamScreenTests
                    Next
                    exam.QuestList(1).CaseList(1).Result = clsResult.ResultTypes.Miss
                    exam.QuestList(4).CaseList(0).Result = clsResult.ResultTypes.Miss
-                   Dim screen As velrovikExam = _Show(velrovikExam.ReviewModes.Miss)
+                   Dim screen As frmExam = _Show(frmExam.ReviewModes.Miss)
 
                    Dim queue As List(Of clsExamQuestContainer) = _Queue(screen)
                    Assert.Equal({exam.QuestList(1), exam.QuestList(4)}, queue.Select(Function(c) c.ExamQuest))
@@ -190,7 +190,7 @@ Public Class ExamScreenTests
     <Fact>
     Public Sub WordFillsTheScreenAboveTheStripAndIsPutBackWhenMaximized()
         Ui.Run(Sub()
-                   Dim screen As velrovikExam = _Show(velrovikExam.ReviewModes.None)
+                   Dim screen As frmExam = _Show(frmExam.ReviewModes.None)
                    Dim ofc As clsWordWindow = _Word(screen)
                    Dim area As Drawing.Rectangle = Windows.Forms.Screen.PrimaryScreen.WorkingArea
                    Assert.Equal(area.Bottom, screen.Bounds.Bottom)
@@ -209,7 +209,7 @@ Public Class ExamScreenTests
     Public Sub ResultButtonMarksTheQuestionNowAndShowsEachCase()
         Ui.Run(Sub()
                    _Menu.Exam.UseResult = True
-                   Dim screen As velrovikExam = _Show(velrovikExam.ReviewModes.None)
+                   Dim screen As frmExam = _Show(frmExam.ReviewModes.None)
                    _Click(screen, "pbpNext")
                    Dim doc As Word.Document = _Word(screen).App.ActiveDocument
                    doc.PageSetup.HeaderDistance = 28.35F

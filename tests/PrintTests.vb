@@ -65,7 +65,7 @@ Public Class PrintTests
     <Fact>
     Public Sub PrintingTheReportOfAMarkedExamWritesOnePage()
         Ui.Run(Sub()
-                   Dim result As velrovikResult = ShowMarkedResults()
+                   Dim result As frmResult = ShowMarkedResults()
                    Ui.CallPrivate(result, "pbpPrint_Click", result, EventArgs.Empty)
                    Assert.Empty(Ui.Messages)
                    Assert.True(result.Visible)
@@ -97,7 +97,7 @@ Public Class PrintTests
         cups.SetValue(Nothing, False)
         Try
             Ui.Run(Sub()
-                       Dim result As velrovikResult = ShowMarkedResults()
+                       Dim result As frmResult = ShowMarkedResults()
                        Ui.CallPrivate(result, "pbpPrint_Click", result, EventArgs.Empty)
                    End Sub)
         Finally

@@ -26,11 +26,11 @@ Friend Module ResultFlow
     End Function
 
     ''' <summary>Opens the results screen of MarkedRound1 as the start menu does. Call on the UI thread.</summary>
-    Public Function ShowMarkedResults() As velrovikResult
-        Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+    Public Function ShowMarkedResults() As frmResult
+        Dim menu As frmStartMenu = Ui.DefaultForm(Of frmStartMenu)()
         menu.Exam = MarkedRound1()
-        menu.ChangeForm(menu, GetType(velrovikResult))
-        Return Ui.DefaultForm(Of velrovikResult)()
+        menu.ChangeForm(menu, GetType(frmResult))
+        Return Ui.DefaultForm(Of frmResult)()
     End Function
 
     ''' <summary>The percentage a bar graph shows: where its bar ends on the top row of pixels.</summary>
@@ -95,8 +95,8 @@ Public Class ResultScreenTests
     <Fact>
     Public Sub ResultsShowTheRateAndARowPerStandard()
         Ui.Run(Sub()
-                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
-                   Dim result As velrovikResult = ShowMarkedResults()
+                   Dim menu As frmStartMenu = Ui.DefaultForm(Of frmStartMenu)()
+                   Dim result As frmResult = ShowMarkedResults()
                    Assert.True(result.Visible)
                    ' The program runs on: a failing Load would end it, closing the start menu.
                    Assert.False(menu.IsDisposed)
@@ -120,7 +120,7 @@ Public Class ResultScreenTests
     <Fact>
     Public Sub CaseButtonOpensThatCasesAnswer()
         Ui.Run(Sub()
-                   Dim result As velrovikResult = ShowMarkedResults()
+                   Dim result As frmResult = ShowMarkedResults()
 
                    ' Question 2's second case.
                    Dim quest As ucResultQuest = Find(Of Panel)(result, "pnlQuestList1").Controls.OfType(Of ucResultQuest)().Single(Function(q) q.QuestIndex = 1)
@@ -142,11 +142,11 @@ Public Class ResultScreenTests
         Dim exam As clsExam = MarkedRound1()
         clsHistory.WriteDataXml(exam)
         Ui.Run(Sub()
-                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+                   Dim menu As frmStartMenu = Ui.DefaultForm(Of frmStartMenu)()
                    Ui.CallPrivate(menu, "pbpHistory_Click", menu, EventArgs.Empty)
 
                    ' The attempt is round 1's oldest: the row that names the round, as its first time.
-                   Dim history As velrovikHistory = Ui.DefaultForm(Of velrovikHistory)()
+                   Dim history As frmHistory = Ui.DefaultForm(Of frmHistory)()
                    Assert.True(history.Visible)
                    Dim row As ucResultExam = Attempt(history, exam.StartDate)
                    Assert.Equal("第1回模擬試験", Find(Of Label)(row, "lblExamNo").Text)
@@ -156,7 +156,7 @@ Public Class ResultScreenTests
                    Assert.Equal(76, BarRate(Find(Of PictureBox)(row, "picRate"), Color.FromArgb(255, 222, 171)))
 
                    Ui.CallPrivate(row, "pbpResult_Click", row, EventArgs.Empty)
-                   Dim result As velrovikResult = Ui.DefaultForm(Of velrovikResult)()
+                   Dim result As frmResult = Ui.DefaultForm(Of frmResult)()
                    Assert.True(result.Visible)
                    Assert.False(history.Visible)
                    Assert.Equal(exam.StartDate, menu.Exam.StartDate)
@@ -165,7 +165,7 @@ Public Class ResultScreenTests
 
                    ' Back to the history through the results screen, and delete the attempt.
                    Ui.CallPrivate(result, "pbpHistory_Click", result, EventArgs.Empty)
-                   history = Ui.DefaultForm(Of velrovikHistory)()
+                   history = Ui.DefaultForm(Of frmHistory)()
                    Assert.True(history.Visible)
                    row = Attempt(history, exam.StartDate)
                    Ui.Answer(DialogResult.Yes)
@@ -196,11 +196,11 @@ Public Class ResultScreenTests
         End Try
     End Sub
 
-    Private Shared Function Rows(ByVal history As velrovikHistory) As IEnumerable(Of ucResultExam)
+    Private Shared Function Rows(ByVal history As frmHistory) As IEnumerable(Of ucResultExam)
         Return Find(Of Panel)(history, "pnlResultList").Controls.OfType(Of ucResultExam)()
     End Function
 
-    Private Shared Function Attempt(ByVal history As velrovikHistory, ByVal startDate As Date) As ucResultExam
+    Private Shared Function Attempt(ByVal history As frmHistory, ByVal startDate As Date) As ucResultExam
         Return Rows(history).Single(Function(r) CDate(r.XmlIndex) = startDate)
     End Function
 End Class

@@ -28,7 +28,7 @@ Public Class StartMenuTests
     <Fact>
     Public Sub StartWithoutRoundSaysSo()
         Ui.Run(Sub()
-                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+                   Dim menu As frmStartMenu = Ui.DefaultForm(Of frmStartMenu)()
                    Ui.CallPrivate(menu, "pbpStartOff_Click", menu, EventArgs.Empty)
                End Sub)
         Assert.Equal({"試験回を選択してください。"}, Ui.Messages)
@@ -37,7 +37,7 @@ Public Class StartMenuTests
     <Fact>
     Public Sub PickedRoundStartsTheExamInWord()
         Ui.Run(Sub()
-                   Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+                   Dim menu As frmStartMenu = Ui.DefaultForm(Of frmStartMenu)()
                    Assert.True(menu.StudyFolder.Open())
                    Dim button As ucPictureCheckboxPanel = CType(Ui.GetPrivate(menu, "pcpExam02"), ucPictureCheckboxPanel)
                    button.Checked = True
@@ -46,7 +46,7 @@ Public Class StartMenuTests
 
                    Ui.CallPrivate(menu, "pbpStart_Click", menu, EventArgs.Empty)
 
-                   Dim exam As velrovikExam = Ui.DefaultForm(Of velrovikExam)()
+                   Dim exam As frmExam = Ui.DefaultForm(Of frmExam)()
                    Assert.True(exam.Visible)
                    Assert.Equal(25, menu.Exam.QuestList.Count)
                    Dim ofc As clsWordWindow = CType(Ui.GetPrivate(exam, "_OfcApp"), clsWordWindow)
@@ -63,21 +63,21 @@ Public Class StartMenuTests
         File.WriteAllText(Path.Combine(own, "mine.txt"), "mine")
         Try
             Ui.Run(Sub()
-                       Dim menu As velrovikStartMenu = Ui.DefaultForm(Of velrovikStartMenu)()
+                       Dim menu As frmStartMenu = Ui.DefaultForm(Of frmStartMenu)()
                        Assert.True(menu.StudyFolder.Open())
                        Assert.False(File.Exists(Path.Combine(own, "mine.txt")))
                        File.WriteAllText(Path.Combine(own, "1-01.docx"), "")
 
                        Ui.Answer(DialogResult.No)
                        Dim closing As New FormClosingEventArgs(CloseReason.UserClosing, False)
-                       Ui.CallPrivate(menu, "velrovikStartMenu_FormClosing", menu, closing)
+                       Ui.CallPrivate(menu, "frmStartMenu_FormClosing", menu, closing)
                        Assert.True(closing.Cancel)
 
                        Ui.Answer(DialogResult.Yes)
                        closing = New FormClosingEventArgs(CloseReason.UserClosing, False)
-                       Ui.CallPrivate(menu, "velrovikStartMenu_FormClosing", menu, closing)
+                       Ui.CallPrivate(menu, "frmStartMenu_FormClosing", menu, closing)
                        Assert.False(closing.Cancel)
-                       Ui.CallPrivate(menu, "velrovikStartMenu_FormClosed", menu, New FormClosedEventArgs(CloseReason.UserClosing))
+                       Ui.CallPrivate(menu, "frmStartMenu_FormClosed", menu, New FormClosedEventArgs(CloseReason.UserClosing))
                    End Sub)
             Assert.Equal(2, Ui.Messages.Count)
             Assert.True(File.Exists(Path.Combine(own, "mine.txt")))

@@ -13,7 +13,7 @@ Namespace My
         End Sub
 
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = My.Forms.velrovikStartMenu
+            Me.MainForm = My.Forms.frmStartMenu
         End Sub
 
     End Class

@@ -1,7 +1,7 @@
 Imports System.IO
 
-Public Class velrovikExam
-    Private _StartMenu As velrovikStartMenu
+Public Class frmExam
+    Private _StartMenu As frmStartMenu
     Private _OfcApp As clsOfficeWindow
     Private _ExamTime As clsExamTimer
     ''' <summary>
@@ -71,9 +71,9 @@ Public Class velrovikExam
         Me.pbpNext.SetImageFiles("btn_next.png", "btn_next_on.png", "btn_next_on.png", "btn_next_on.png", False)
 
         'メインメニュー格納プロパティをセット
-        Me._StartMenu = velrovikStartMenu
+        Me._StartMenu = frmStartMenu
 
-        AddHandler Me.Load, AddressOf velrovikExam_Load
+        AddHandler Me.Load, AddressOf frmExam_Load
         AddHandler Me.timOfficeSize.Tick, AddressOf timOfficeSize_Tick
     End Sub
 
@@ -361,7 +361,7 @@ Public Class velrovikExam
     ''' Builds the queue of questions still to answer: from the backup when the exam is resumed,
     ''' otherwise from the exam's list (in review mode only the questions of that review).
     ''' </summary>
-    Private Sub velrovikExam_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmExam_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim exam As clsExam = _StartMenu.Exam
         Dim isResume As Boolean = clsBackup.IsExist
 
@@ -484,7 +484,7 @@ Public Class velrovikExam
 
                     ' Return is needed because the form has been handed over, so nothing further
                     ' in this tick should run.
-                    _StartMenu.ChangeForm(Me, GetType(velrovikResult))
+                    _StartMenu.ChangeForm(Me, GetType(frmResult))
 
                     Return
                 Else
@@ -620,7 +620,7 @@ Public Class velrovikExam
                 ' The office window is enabled again before _ExamEnd so that it can be closed.
                 _ExamEnd()
 
-                _StartMenu.ChangeForm(Me, GetType(velrovikResult))
+                _StartMenu.ChangeForm(Me, GetType(frmResult))
 
                 'マウスポインタを元に戻す
                 Me.Cursor = Cursors.Default
@@ -784,11 +784,11 @@ Public Class velrovikExam
     '================================================================================
     '= フォームのイベント処理
     '--------------------------------------------------------------------------------
-    Private Sub velrovikExam_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmExam_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         'OFFICEにフォーカス
         _OfcApp.SetForeground()
     End Sub
-    Private Sub velrovikExam_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmExam_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' A close request, such as Alt+F4, is cancelled while the form is visible. It goes through
         ' only once the form is hidden.
         If Me.Visible = True Then

@@ -1,4 +1,4 @@
-Public Class velrovikStartMenu
+Public Class frmStartMenu
     Public Exam As clsExam
     Public StudyFolder As New clsMosBase.clsStudyFolder
 
@@ -132,7 +132,7 @@ Public Class velrovikStartMenu
         ' ウィンドウサイズの初期幅、高さを記録する
         MenuLeftDefaultSize = picMenuLeft.Size
 
-        ' These are captured here, before any Resize, so the ratios in velrovikStartMenu_Resize are
+        ' These are captured here, before any Resize, so the ratios in frmStartMenu_Resize are
         ' based on the designer sizes.
         _InitMenuHeight = pnlMenu.Height
 
@@ -142,7 +142,7 @@ Public Class velrovikStartMenu
     End Sub
 
     ' Private
-    Private Sub velrovikStartMenu_Load( _
+    Private Sub frmStartMenu_Load( _
             ByVal sender As System.Object, _
             ByVal e As System.EventArgs) _
             Handles MyBase.Load
@@ -366,7 +366,7 @@ Public Class velrovikStartMenu
         pbpStart.Visible = False
     End Sub
 
-    Private Sub velrovikStartMenu_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmStartMenu_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         ' This runs in Shown rather than Load, so the menu exists before it hides itself to resume
         ' the exam.
         If clsBackup.IsExist Then
@@ -389,7 +389,7 @@ Public Class velrovikStartMenu
                 clsBackup.DeleteBackupXml()
             Else
                 Me.Visible = False
-                velrovikExam.Show()
+                frmExam.Show()
             End If
         End If
     End Sub
@@ -405,7 +405,7 @@ Public Class velrovikStartMenu
 
         ' Bounds are copied back only from non-exam forms, and only in Normal state, so a
         ' maximized form does not hand over its maximized size.
-        If fromForm.GetType().Name <> GetType(velrovikExam).Name Then
+        If fromForm.GetType().Name <> GetType(frmExam).Name Then
             If fromForm.WindowState = FormWindowState.Normal Then
                 Me.Left = fromForm.Left
                 Me.Top = fromForm.Top
@@ -416,12 +416,12 @@ Public Class velrovikStartMenu
         End If
 
 		Select Case toFormType.Name
-			Case GetType(velrovikExam).Name
-				velrovikExam.Show()
-			Case GetType(velrovikResult).Name
-				_OpenForm(velrovikResult)
-			Case GetType(velrovikHistory).Name
-				_OpenForm(velrovikHistory)
+			Case GetType(frmExam).Name
+				frmExam.Show()
+			Case GetType(frmResult).Name
+				_OpenForm(frmResult)
+			Case GetType(frmHistory).Name
+				_OpenForm(frmHistory)
 			' Returning to the menu clears the selection so Start and the answer animation both
 			' require a fresh choice.
 			Case Else
@@ -437,7 +437,7 @@ Public Class velrovikStartMenu
 		End Select
 
         ' The menu is only hidden so it can be shown again. Any other source form is closed.
-        If fromForm.GetType().Name <> GetType(velrovikStartMenu).Name Then
+        If fromForm.GetType().Name <> GetType(frmStartMenu).Name Then
             ' 変更元のフォームを閉じる
             fromForm.Visible = False
             fromForm.Close()
@@ -553,8 +553,8 @@ Public Class velrovikStartMenu
         Exam.UseAnswer = chkUseAnswer.Checked
 
         ' フォームを使いまわす場合
-        velrovikExam.ReviewMode = velrovikExam.ReviewModes.None
-        ChangeForm(Me, GetType(velrovikExam))
+        frmExam.ReviewMode = frmExam.ReviewModes.None
+        ChangeForm(Me, GetType(frmExam))
     End Sub
 
     ' Private
@@ -595,7 +595,7 @@ Public Class velrovikStartMenu
             ByVal e As System.EventArgs) _
             Handles pbpHistory.Click
 
-        ChangeForm(Me, GetType(velrovikHistory))
+        ChangeForm(Me, GetType(frmHistory))
     End Sub
 
     ' Private
@@ -607,7 +607,7 @@ Public Class velrovikStartMenu
         Me.Close()
     End Sub
 
-    Private Sub velrovikStartMenu_FormClosing( _
+    Private Sub frmStartMenu_FormClosing( _
             ByVal sender As Object, _
             ByVal e As System.Windows.Forms.FormClosingEventArgs) _
             Handles MyBase.FormClosing
@@ -628,7 +628,7 @@ Public Class velrovikStartMenu
         End If
     End Sub
 
-    Private Sub velrovikStartMenu_FormClosed( _
+    Private Sub frmStartMenu_FormClosed( _
             ByVal sender As Object, _
             ByVal e As System.Windows.Forms.FormClosedEventArgs) _
             Handles MyBase.FormClosed
@@ -696,7 +696,7 @@ Public Class velrovikStartMenu
         Call ttpHelp.Hide(Me)
     End Sub
 
-    Private Sub velrovikStartMenu_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmStartMenu_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' 左の写真の幅
         If MenuLeftDefaultSize.Height > 0 Then
             ' The width follows the height ratio to keep the image's proportions. A 310x656

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class velrovikResult
+Partial Class frmResult
     Inherits System.Windows.Forms.Form
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
@@ -527,7 +527,7 @@ Partial Class velrovikResult
         Me.pbpStartMenu.Size = New System.Drawing.Size(114, 26)
         Me.pbpStartMenu.TabIndex = 0
         '
-        'velrovikResult
+        'frmResult
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
@@ -536,9 +536,9 @@ Partial Class velrovikResult
         Me.Controls.Add(Me.pnlBody)
         Me.Controls.Add(Me.pnlFooter)
         Me.Controls.Add(Me.pnlHeader)
-        Me.Name = "velrovikResult"
+        Me.Name = "frmResult"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "velrovikResult"
+        Me.Text = "frmResult"
         Me.pnlStandardList.ResumeLayout(False)
         Me.pnlFooter.ResumeLayout(False)
         CType(Me.picRadar, System.ComponentModel.ISupportInitialize).EndInit()

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class velrovikExam
+Partial Class frmExam
     Inherits System.Windows.Forms.Form
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
@@ -305,7 +305,7 @@ Partial Class velrovikExam
         '
         Me.timOfficeSize.Interval = 500
         '
-        'velrovikExam
+        'frmExam
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
@@ -316,7 +316,7 @@ Partial Class velrovikExam
         Me.Controls.Add(Me.pnlFooter)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "velrovikExam"
+        Me.Name = "frmExam"
         Me.pnlFooter.ResumeLayout(False)
         Me.pnlQuestNo.ResumeLayout(False)
         Me.pnlTime.ResumeLayout(False)

@@ -1,6 +1,6 @@
-Public Class velrovikPrintResult
+Public Class frmPrintResult
 
-    Private _StartMenu As velrovikStartMenu
+    Private _StartMenu As frmStartMenu
 
     Public Sub New()
         InitializeComponent()
@@ -10,9 +10,9 @@ Public Class velrovikPrintResult
         lblLevelName.Text = clsMos.LevelName
 
     End Sub
-    Private Sub velrovikResult_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmResult_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This must be set before the _Make calls, which all read _StartMenu.Exam.
-        _StartMenu = velrovikStartMenu
+        _StartMenu = frmStartMenu
 
         'レーダーチャート
         Dim rc As clsRadarChart

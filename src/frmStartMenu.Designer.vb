@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class velrovikStartMenu
+Partial Class frmStartMenu
     Inherits System.Windows.Forms.Form
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
@@ -367,7 +367,7 @@ Partial Class velrovikStartMenu
         Me.picMenuLeft.TabIndex = 8
         Me.picMenuLeft.TabStop = False
         '
-        'velrovikStartMenu
+        'frmStartMenu
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
@@ -377,9 +377,9 @@ Partial Class velrovikStartMenu
         Me.Controls.Add(Me.pnlMenu)
         Me.Controls.Add(Me.picMenuLeft)
         Me.Controls.Add(Me.pnlFooter)
-        Me.Name = "velrovikStartMenu"
+        Me.Name = "frmStartMenu"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "velrovikStartMenu"
+        Me.Text = "frmStartMenu"
         Me.pnlFooter.ResumeLayout(False)
         Me.pnlMenu.ResumeLayout(False)
         Me.pnlTitle.ResumeLayout(False)

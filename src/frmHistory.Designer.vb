@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class velrovikHistory
+Partial Class frmHistory
     Inherits System.Windows.Forms.Form
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
@@ -204,7 +204,7 @@ Partial Class velrovikHistory
         Me.pbpStartMenu.Size = New System.Drawing.Size(114, 26)
         Me.pbpStartMenu.TabIndex = 0
         '
-        'velrovikHistory
+        'frmHistory
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
@@ -214,9 +214,9 @@ Partial Class velrovikHistory
         Me.Controls.Add(Me.pnlResultList)
         Me.Controls.Add(Me.pnlFooter)
         Me.Controls.Add(Me.pnlHeader)
-        Me.Name = "velrovikHistory"
+        Me.Name = "frmHistory"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "velrovikResult"
+        Me.Text = "frmResult"
         Me.pnlResultListHeader.ResumeLayout(False)
         CType(Me.picResultListHeaderLeft, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.picResultListHeaderRight, System.ComponentModel.ISupportInitialize).EndInit()

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class velrovikPrintResult
+Partial Class frmPrintResult
     Inherits System.Windows.Forms.Form
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
@@ -646,15 +646,15 @@ Partial Class velrovikPrintResult
         Me.pnlPrint.Size = New System.Drawing.Size(945, 1170)
         Me.pnlPrint.TabIndex = 72
         '
-        'velrovikPrintResult
+        'frmPrintResult
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(945, 1170)
         Me.Controls.Add(Me.pnlPrint)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
-        Me.Name = "velrovikPrintResult"
-        Me.Text = "velrovikPrintResult"
+        Me.Name = "frmPrintResult"
+        Me.Text = "frmPrintResult"
         Me.pnlQuestList.ResumeLayout(False)
         CType(Me.picRadar, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlQuestListHeader.ResumeLayout(False)

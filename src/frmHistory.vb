@@ -4,9 +4,9 @@ Imports System.Windows.Forms.PictureBox
 ''' Results-history screen. Rows are rebuilt from the history XML on load and after every
 ''' delete.
 ''' </summary>
-Public Class velrovikHistory
+Public Class frmHistory
 
-    Private _StartMenu As velrovikStartMenu
+    Private _StartMenu As frmStartMenu
     Private _Data As clsHistory
 
     Public Sub New()
@@ -22,7 +22,7 @@ Public Class velrovikHistory
 
         ' Takes the default instance of the start menu form. Closing, navigation and the
         ' selected exam all go through it.
-        _StartMenu = velrovikStartMenu
+        _StartMenu = frmStartMenu
 
         'フォームの設定
         '【背景色】変更
@@ -51,7 +51,7 @@ Public Class velrovikHistory
         pbpExit.SetImageFiles("btn_exit.png", "btn_exit_on.png", "btn_exit_on.png", "btn_exit_on.png", False)
     End Sub
 
-    Private Sub velrovikHistory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmHistory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         _MakeResult()
     End Sub
 
@@ -152,7 +152,7 @@ Public Class velrovikHistory
         ' Nothing means the attempt file could not be read. The form stays here and shows an
         ' error.
         If Not IsNothing(_StartMenu.Exam) Then
-            velrovikStartMenu.ChangeForm(Me, velrovikResult.GetType)
+            frmStartMenu.ChangeForm(Me, frmResult.GetType)
         Else
             dlgMessage.ShowDialog("ファイルの読み込みに失敗しました。", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End If
@@ -174,14 +174,14 @@ Public Class velrovikHistory
     End Sub
 
     Private Sub pbpStartMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbpStartMenu.Click
-        _StartMenu.ChangeForm(Me, GetType(velrovikStartMenu))
+        _StartMenu.ChangeForm(Me, GetType(frmStartMenu))
     End Sub
 
     Private Sub pbpExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbpExit.Click
         Me.Close()
     End Sub
 
-    Private Sub velrovikHistory_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmHistory_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' While this form is shown, a close request is passed to the start menu and this close
         ' is cancelled. Once the form is hidden, closing proceeds normally.
         If Me.Visible = True Then

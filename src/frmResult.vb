@@ -1,5 +1,5 @@
-Public Class velrovikResult
-    Private _StartMenu As velrovikStartMenu
+Public Class frmResult
+    Private _StartMenu As frmStartMenu
     Private _InitRateWidth As Integer       'レート部分の初期の幅
     Private _InitStandartListWidth As Integer
     Private _InitRateHeight As Integer
@@ -104,9 +104,9 @@ Public Class velrovikResult
     ''' フォームロード、フォームを作成
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub velrovikResult_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Uses the default velrovikStartMenu instance, whose Exam supplies all data on this screen.
-        Me._StartMenu = velrovikStartMenu
+    Private Sub frmResult_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Uses the default frmStartMenu instance, whose Exam supplies all data on this screen.
+        Me._StartMenu = frmStartMenu
 
         Dim i As Integer
         Dim RadarChart As clsRadarChart
@@ -158,7 +158,7 @@ Public Class velrovikResult
         End If
         'レビュータイム
         If Me._StartMenu.Exam.NoUseTimeCount _
-            Or velrovikExam.IsReview = False Then
+            Or frmExam.IsReview = False Then
             ' The review time shows dashes when time counting is off or the exam did not go
             ' through review.
             Me.lblReviewTime.Text = "--:--"
@@ -294,7 +294,7 @@ Public Class velrovikResult
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub velrovikResult_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmResult_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' While this form is visible, closing it is passed on to the start menu and this close is
         ' cancelled. When the form is hidden, the close goes ahead.
         If Me.Visible Then
@@ -313,10 +313,10 @@ Public Class velrovikResult
     Private Sub pbpReviewMiss_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbpReviewMiss.Click
         '不正解の問題を見る
         If Not Me._StartMenu.Exam.IsAllRight Then
-            ' Each review button first checks that a matching question exists, so velrovikExam is never
+            ' Each review button first checks that a matching question exists, so frmExam is never
             ' opened with nothing to review.
-            velrovikExam.ReviewMode = velrovikExam.ReviewModes.Miss
-            Me._StartMenu.ChangeForm(Me, GetType(velrovikExam))
+            frmExam.ReviewMode = frmExam.ReviewModes.Miss
+            Me._StartMenu.ChangeForm(Me, GetType(frmExam))
         Else
             dlgMessage.ShowDialog("すべて正解です。不正解の問題はありません。", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -330,8 +330,8 @@ Public Class velrovikResult
     ''' <remarks></remarks>
     Private Sub pbpReviewCheckOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbpReviewCheckOn.Click
         If Me._StartMenu.Exam.IsCheckExist Then
-            velrovikExam.ReviewMode = velrovikExam.ReviewModes.CheckOn
-            Me._StartMenu.ChangeForm(Me, GetType(velrovikExam))
+            frmExam.ReviewMode = frmExam.ReviewModes.CheckOn
+            Me._StartMenu.ChangeForm(Me, GetType(frmExam))
         Else
             dlgMessage.ShowDialog("チェックがオンになっている問題はありません。", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -345,8 +345,8 @@ Public Class velrovikResult
     ''' <remarks></remarks>
     Private Sub pbpReviewBookMark_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbpReviewBookMark.Click
         If Me._StartMenu.Exam.IsBookMarkExist Then
-            velrovikExam.ReviewMode = velrovikExam.ReviewModes.BookMark
-            Me._StartMenu.ChangeForm(Me, GetType(velrovikExam))
+            frmExam.ReviewMode = frmExam.ReviewModes.BookMark
+            Me._StartMenu.ChangeForm(Me, GetType(frmExam))
         Else
             dlgMessage.ShowDialog("付箋が付いている問題はありません。", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -387,24 +387,24 @@ Public Class velrovikResult
             My.Application.DoEvents()
             If NameInput.DialogResult = Windows.Forms.DialogResult.Yes Then
                 'はいが押されていたら印刷プロセスに入る
-                velrovikPrintResult.lblName.Text = NameInput.tbxName.Text '名前の設定
+                frmPrintResult.lblName.Text = NameInput.tbxName.Text '名前の設定
 
                 'フォームを裏回し
-                velrovikPrintResult.Visible = False
+                frmPrintResult.Visible = False
                 ' The form is actually shown so its controls are created and laid out for
                 ' printing. Opacity 0 and a position offset by its own size to negative
                 ' coordinates keep it off the visible screen.
-                velrovikPrintResult.Opacity = 0
-                velrovikPrintResult.Show()
-                velrovikPrintResult.Left = velrovikPrintResult.Width * -1
-                velrovikPrintResult.Top = velrovikPrintResult.Height * -1
-                velrovikPrintResult.SendToBack()
-                velrovikPrintResult.Opacity = 100
+                frmPrintResult.Opacity = 0
+                frmPrintResult.Show()
+                frmPrintResult.Left = frmPrintResult.Width * -1
+                frmPrintResult.Top = frmPrintResult.Height * -1
+                frmPrintResult.SendToBack()
+                frmPrintResult.Opacity = 100
 
-                Print.PrintControl(velrovikPrintResult.pnlPrint) '印刷実行
+                Print.PrintControl(frmPrintResult.pnlPrint) '印刷実行
 
                 ''元に戻す
-                velrovikPrintResult.Close()
+                frmPrintResult.Close()
             End If
             ' Reached whether or not Yes was chosen.
             NameInput.Dispose()
@@ -418,7 +418,7 @@ Public Class velrovikResult
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub pbpStartMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbpStartMenu.Click
-        Me._StartMenu.ChangeForm(Me, GetType(velrovikStartMenu))
+        Me._StartMenu.ChangeForm(Me, GetType(frmStartMenu))
     End Sub
 
     ''' <summary>
@@ -428,7 +428,7 @@ Public Class velrovikResult
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub pbpHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbpHistory.Click
-        Me._StartMenu.ChangeForm(Me, GetType(velrovikHistory))
+        Me._StartMenu.ChangeForm(Me, GetType(frmHistory))
     End Sub
 
     ''' <summary>
@@ -483,7 +483,7 @@ Public Class velrovikResult
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub velrovikResult_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmResult_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.timRefresh.Enabled = True
     End Sub
 
