@@ -8,7 +8,7 @@ Imports System.Drawing.Printing
 ''' </summary>
 Public Class clsPrint
 	Private _MemoryImage As System.Drawing.Bitmap
-	Private Shared ReadOnly _PaperSize As PaperKind = PaperKind.A4
+	Private Shared ReadOnly _PaperKind As PaperKind = PaperKind.A4
 	''' <summary>
 	''' Scale for the captured image on paper: 0.8 draws a 500-pixel-wide control 400 units wide.
 	''' </summary>
@@ -33,7 +33,7 @@ Public Class clsPrint
         Dim isHit As Boolean = False
         ' If the printer lists no A4 size, nothing is printed and a message is shown instead.
         For Each ps As PaperSize In prdPage.PrinterSettings.PaperSizes
-            If ps.Kind = _PaperSize Then
+            If ps.Kind = _PaperKind Then
                 prdPage.DefaultPageSettings.PaperSize = ps
                 prdPage.DefaultPageSettings.Landscape = False
                 isHit = True
@@ -43,7 +43,7 @@ Public Class clsPrint
             ' The capture must exist before Print, since the PrintPage handler draws _MemoryImage.
             _MemoryImage = _CaptureForm(printControl)
             System.Windows.Forms.Application.DoEvents()
-            AddHandler prdPage.PrintPage, AddressOf prdCtrl_PrintPage
+            AddHandler prdPage.PrintPage, AddressOf prdPage_PrintPage
             prdPage.Print()
             _MemoryImage.Dispose()
         Else
@@ -77,7 +77,7 @@ Public Class clsPrint
 		Next
 	End Sub
 
-	Private Sub prdCtrl_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+	Private Sub prdPage_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 		' One page only, drawn at offset (20, 80); whatever exceeds the page at 80% is cut off.
 		e.Graphics.DrawImage(_MemoryImage, 20, 80, CInt(_MemoryImage.Width * _Power), CInt(_MemoryImage.Height * _Power))
 	End Sub

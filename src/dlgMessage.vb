@@ -1,6 +1,6 @@
 Public Class dlgMessage
 
-    Private Sub dlgStop_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgMessage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Me.Text = clsMos.AppConstName
 	End Sub
 

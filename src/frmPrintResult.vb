@@ -10,7 +10,7 @@ Public Class frmPrintResult
         lblLevelName.Text = clsMos.LevelName
 
     End Sub
-    Private Sub frmResult_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPrintResult_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This must be set before the _Make calls, which all read _StartMenu.Exam.
         _StartMenu = frmStartMenu
 

@@ -147,7 +147,7 @@ Public Class ucResultQuest
 #End Region
 
 #Region "イベント"
-    Private Sub picResult_Click(ByVal sender As System.Object, _
+    Private Sub pbpResult_Click(ByVal sender As System.Object, _
                              ByVal e As System.EventArgs) Handles pbpResult1.Click, _
                              pbpResult2.Click, pbpResult3.Click
         ' The clicked panel is passed as sender, so the listener can tell which sub-task was
