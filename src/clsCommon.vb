@@ -161,10 +161,8 @@ Public Class clsCommon
 
         dc = clsWinApi.GetDC(MdcHandle)
         If dc <> MdcHandle Then
-            ' LOGPIXELSX
-            dpiInfo.x = clsWinApi.GetDeviceCaps(dc, 88)
-            ' LOGPIXELSY
-            dpiInfo.y = clsWinApi.GetDeviceCaps(dc, 90)
+            dpiInfo.x = clsWinApi.GetDeviceCaps(dc, clsWinApi.DeviceCaps.LOGPIXELSX)
+            dpiInfo.y = clsWinApi.GetDeviceCaps(dc, clsWinApi.DeviceCaps.LOGPIXELSY)
 
             ' Released with the same zero window handle that was passed to GetDC, keeping the pair
             ' matched.
@@ -191,7 +189,7 @@ Public Class clsCommon
         hwnd = CType(handle.GetValue(toolTip, Nothing), IntPtr)
 
         '最大幅を指定する (TTM_SETMAXTIPWIDTH)
-        clsWinApi.SendMessage(hwnd, 1048UI, 0, width)
+        clsWinApi.SendMessage(hwnd, clsWinApi.SendMessages.TTM_SETMAXTIPWIDTH, 0, width)
     End Sub
 
     ''' <summary>

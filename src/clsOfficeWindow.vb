@@ -173,7 +173,7 @@ Public MustInherit Class clsOfficeWindow
 
             'システムメニューを消していないとレイヤードウィンドウ中にクローズボックスを押されたときに
             '落ちることがある
-            clsWinApi.RemoveMenu(clsWinApi.GetSystemMenu(Me.Hwnd, clsWinApi.APIBool.FALSE), &HF060&, clsWinApi.enmSelectMenuMethod.MF_BYCOMMAND)
+            clsWinApi.RemoveMenu(clsWinApi.GetSystemMenu(Me.Hwnd, clsWinApi.APIBool.FALSE), clsWinApi.SystemMenuItems.SC_CLOSE, clsWinApi.enmSelectMenuMethod.MF_BYCOMMAND)
 
             '表示状態の保存
             Me._EscWinState = Me.WindowState

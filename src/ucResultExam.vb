@@ -56,9 +56,9 @@ Public Class ucResultExam
         Me.lblStartDate.BackColor = back_col
 
         ' The three border lines share one colour whatever the row index.
-        Me.lblUnder.BackColor = Color.FromArgb(-7294222)
-        Me.lblLeft.BackColor = Color.FromArgb(-7294222)
-        Me.lblRight.BackColor = Color.FromArgb(-7294222)
+        Me.lblUnder.BackColor = Color.FromArgb(&HFF90B2F2)
+        Me.lblLeft.BackColor = Color.FromArgb(&HFF90B2F2)
+        Me.lblRight.BackColor = Color.FromArgb(&HFF90B2F2)
 
         ' The raw StartDate string is kept as the record key for DeleteExamXml; only the label
         ' text below is reformatted, so the key must not be formatted.
