@@ -160,7 +160,7 @@ Public Class clsExam
 			For Each ec In quest.CaseList
 
 				' Standard 3 maps to index 2.
-				stNo = CShort(ec.Standard) - 1
+				stNo = ec.Standard - 1
 
 				'　設問数を求める
 				_StandardList(stNo).CaseCount += 1
@@ -418,7 +418,7 @@ Public Class clsExam
 		For Each x In questXml.ChildNodes
 			If x.Name = "examItem" Then
 				e = New clsExamQuest
-				e.ExamNo = CShort(examNo)
+				e.ExamNo = examNo
 				e.QuestNo = CShort(x.Attributes("idx").Value)
 				QuestList.Add(e)
 

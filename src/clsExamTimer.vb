@@ -41,7 +41,7 @@ Public Class clsExamTimer
             If IsOverMaxViewTime = False Then
                 ' Ticks are 100 ns, so seconds × 10,000,000 gives a time of day; 125 s gives
                 ' 00:02:05.
-                Return New DateTime(CType(Math.Floor(_GetPassedSecond), Long) * 1000 * 1000 * 10)
+                Return New DateTime(_GetPassedSecond() * 1000 * 1000 * 10)
             Else
                 Return New DateTime(_MaxViewTime * 1000 * 1000 * 10)
             End If

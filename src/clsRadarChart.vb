@@ -128,11 +128,11 @@ Public Class clsRadarChart
     ''' so 4 axes point up, right, down, left.
     ''' </summary>
     Private Shared Function _GetX(ByVal radius As Double, ByVal index As Integer, ByVal quantity As Integer) As Double
-        Return CType(radius * Math.Cos(2 * Math.PI * index / quantity - Math.PI / 2), Double)
+        Return radius * Math.Cos(2 * Math.PI * index / quantity - Math.PI / 2)
     End Function
 
     Private Shared Function _GetY(ByVal radius As Double, ByVal index As Integer, ByVal quantity As Integer) As Double
-        Return CType(radius * Math.Sin(2 * Math.PI * index / quantity - Math.PI / 2), Double)
+        Return radius * Math.Sin(2 * Math.PI * index / quantity - Math.PI / 2)
     End Function
 
 End Class

@@ -92,12 +92,12 @@ Public Class clsRegistryWOW64_64Key
 				'Set/Create an integer value
 				numValue = CType(varValue, Integer)
 				statusCode = RegSetValueEx(hResult, valName, 0, RegTypeConstants.REG_DWORD, numValue, Len(numValue))
-				ResultOK = CBool(statusCode = ERROR_SUCCESS)
+				ResultOK = (statusCode = ERROR_SUCCESS)
 			ElseIf regType = RegTypeConstants.REG_SZ Then 
 				'Set/Create a string value
 				strValue = CType(varValue, String)
 				statusCode = RegSetValueEx(hResult, valName, 0, RegTypeConstants.REG_SZ, strValue, System.Text.Encoding.Default.GetBytes(strValue).Length + 1)
-				ResultOK = CBool(statusCode = ERROR_SUCCESS)
+				ResultOK = (statusCode = ERROR_SUCCESS)
 			End If
 			'Close key
 			RegCloseKey(hResult)

@@ -525,13 +525,13 @@ Public Class frmResult
                 Me.pnlRate.Top = Pedding
                 ' CType from Double to Integer rounds to the nearest value rather than truncating.
                 ' For example, 260.85 becomes 261.
-                Me.pnlRate.Height = CType(Barai * CType((Me._InitRateHeight / TotalHeight), Double), Integer)
+                Me.pnlRate.Height = CType(Barai * (Me._InitRateHeight / TotalHeight), Integer)
                 Me.pnlStandardList.Top = Pedding
                 Me.pnlStandardList.Height = Me.pnlRate.Height
 
                 Me.picExamName.Top = Me.pnlRate.Bottom + Pedding
                 Me.pnlQuestList1.Top = Me.picExamName.Bottom + Pedding
-                Me.pnlQuestList1.Height = CType(Barai * CType((Me._InitQuestListHeight / TotalHeight), Double), Integer)
+                Me.pnlQuestList1.Height = CType(Barai * (Me._InitQuestListHeight / TotalHeight), Integer)
                 Me.pnlQuestList2.Top = Me.picExamName.Bottom + Pedding
                 Me.pnlQuestList2.Height = Me.pnlQuestList1.Height
             End If
@@ -548,7 +548,7 @@ Public Class frmResult
                     ' Every standard row gets the same floored share of the height below the
                     ' header. Any leftover pixels stay empty at the bottom. Controls are matched
                     ' by type name, so the designer's line labels and header panel are left alone.
-                    Me.pnlStandardList.Controls(i).Height = Math.Floor(CType(Me.pnlStandardList.ClientSize.Height - HeaderHeight, Double) / clsMos.StandardList.Length)
+                    Me.pnlStandardList.Controls(i).Height = Math.Floor((Me.pnlStandardList.ClientSize.Height - HeaderHeight) / clsMos.StandardList.Length)
                 End If
             Next
 
@@ -568,7 +568,7 @@ Public Class frmResult
                 If Me.pnlQuestList1.Controls(i).GetType.Name = GetType(ucResultQuest).Name Then
                     Me.pnlQuestList1.Controls(i).Top = QuestTop
                     '全体の枠の高さ-ヘッダーの高さ ÷　問題数
-                    Me.pnlQuestList1.Controls(i).Height = Math.Floor(CType(Me.pnlQuestList1.ClientSize.Height - HeaderHeight, Double) / CType(AllHeight, Double))
+                    Me.pnlQuestList1.Controls(i).Height = Math.Floor((Me.pnlQuestList1.ClientSize.Height - HeaderHeight) / AllHeight)
                     QuestTop = Me.pnlQuestList1.Controls(i).Bottom
                 End If
             Next
@@ -581,7 +581,7 @@ Public Class frmResult
                 If Me.pnlQuestList2.Controls(i).GetType.Name = GetType(ucResultQuest).Name Then
                     Me.pnlQuestList2.Controls(i).Top = QuestTop
                     '全体の枠の高さ-ヘッダーの高さ ÷　問題数
-                    Me.pnlQuestList2.Controls(i).Height = Math.Floor(CType(Me.pnlQuestList2.ClientSize.Height - HeaderHeight, Double) / CType(AllHeight, Double))
+                    Me.pnlQuestList2.Controls(i).Height = Math.Floor((Me.pnlQuestList2.ClientSize.Height - HeaderHeight) / AllHeight)
                     QuestTop = Me.pnlQuestList2.Controls(i).Bottom
                 End If
             Next

@@ -2,7 +2,7 @@ Public Class ucPrintResultQuest
 
     Public Sub SetData(ByVal viewIndex As Integer, ByRef examQuest As clsExamQuest, ByVal isRandom As Boolean)
 
-        lblQuestName.Text = String.Format("問題{0}", CStr(viewIndex))
+        lblQuestName.Text = String.Format("問題{0}", viewIndex)
 
         Dim rowColor As Color
         If viewIndex Mod 2 = 0 Then
@@ -60,7 +60,7 @@ Public Class ucPrintResultQuest
 
         'ランダムの場合
         If isRandom Then
-            lblExamQuestName.Text = String.Format("第{0}回 問題{1}", CStr(examQuest.ExamNo), CStr(examQuest.QuestNo))
+            lblExamQuestName.Text = String.Format("第{0}回 問題{1}", examQuest.ExamNo, examQuest.QuestNo)
             lblExamQuestName.Visible = True
             ' lblLine4 closes the extra column shown only for shuffled exams.
             lblLine4.Visible = True

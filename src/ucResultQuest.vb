@@ -27,7 +27,7 @@ Public Class ucResultQuest
         _IsRandom = isRandom
 
         ' questIndex is zero-based, so index 0 shows as question 1.
-        lblQuestName.Text = String.Format("問題{0}", CStr(questIndex + 1))
+        lblQuestName.Text = String.Format("問題{0}", questIndex + 1)
 
         Dim objPbp As ucPictureButtonPanel
         Dim objLbl As Label
