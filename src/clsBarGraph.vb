@@ -137,11 +137,11 @@ Public Class clsBarGraph
         ' 数値、パーセントの描画
         If Not IsNothing(_NumberImageList) Or Not IsNothing(_PercentImage) Then
             ' 右端を示す座標
-            Dim gettomPos As New Point
+            Dim rightBottomPos As New Point
             ' X is the right edge and Y the bottom of the reserved number box centered on the
             ' canvas; images are placed leftward from X.
-            gettomPos.X = CInt((_Canvas.Width + _NumberSize.Width) / 2)
-            gettomPos.Y = CInt((_Canvas.Height + _NumberSize.Height) / 2)
+            rightBottomPos.X = CInt((_Canvas.Width + _NumberSize.Width) / 2)
+            rightBottomPos.Y = CInt((_Canvas.Height + _NumberSize.Height) / 2)
 
             Dim workImage As Image
             Dim digit As Integer
@@ -177,11 +177,11 @@ Public Class clsBarGraph
 
                 If Not IsNothing(workImage) Then
                     ' 右端から順に描画する
-                    gettomPos.X -= workImage.Width
+                    rightBottomPos.X -= workImage.Width
 
                     ' Images are bottom-aligned on Y, so digits and the percent sign of different
                     ' heights share one baseline.
-                    g.DrawImage(workImage, gettomPos.X, gettomPos.Y - workImage.Height, workImage.Width, workImage.Height)
+                    g.DrawImage(workImage, rightBottomPos.X, rightBottomPos.Y - workImage.Height, workImage.Width, workImage.Height)
                 End If
             Next
         End If

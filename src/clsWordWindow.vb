@@ -125,25 +125,25 @@ Public Class clsWordWindow
     ''' built-in dialogs first and then the two wizard forms by title.
     ''' </summary>
     Public Overrides Function GetDialogBox() As IntPtr
-        Dim p, ids As Integer
+        Dim p, processId As Integer
         Dim w As IntPtr
         Dim w0 As IntPtr = MyBase.GetDialogBox()
         If clsWinApi.IsWindow(w0) <> 0 Then
             Return w0
         ElseIf clsWinApi.IsWindow(Hwnd) <> 0 Then
             Try
-                ' ids receives Word's process id, which limits the dialog search to that process.
-                p = clsWinApi.GetWindowThreadProcessId(Hwnd, ids)
+                ' processId receives Word's process id, which limits the dialog search to that process.
+                p = clsWinApi.GetWindowThreadProcessId(Hwnd, processId)
 
-                w = _GetDialogBox("bosa_sdm_msword", vbNullString, ids)
+                w = _GetDialogBox("bosa_sdm_msword", vbNullString, processId)
                 If clsWinApi.IsWindow(w) <> 0 Then
                     Return w
                 End If
-                w = _GetDialogBox("WindowsForms10.Window.8.app.0.33c0d9d", "はがき宛名面印刷ウィザード", ids)
+                w = _GetDialogBox("WindowsForms10.Window.8.app.0.33c0d9d", "はがき宛名面印刷ウィザード", processId)
                 If clsWinApi.IsWindow(w) <> 0 Then
                     Return w
                 End If
-                w = _GetDialogBox("WindowsForms10.Window.8.app.0.33c0d9d", "はがき文面印刷ウィザード", ids)
+                w = _GetDialogBox("WindowsForms10.Window.8.app.0.33c0d9d", "はがき文面印刷ウィザード", processId)
                 If clsWinApi.IsWindow(w) <> 0 Then
                     Return w
                 End If

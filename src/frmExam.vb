@@ -155,8 +155,7 @@ Public Class frmExam
 
         'ファイルを開く
         If IsNothing(ExamFile) = False Then
-            Dim ret As Boolean = _OfcApp.OpenFile(System.IO.Path.Combine(_StartMenu.StudyFolder.Path, ExamFile))
-            If ret = False Then
+            If _OfcApp.OpenFile(System.IO.Path.Combine(_StartMenu.StudyFolder.Path, ExamFile)) = False Then
                 dlgMessage.ShowDialog("ファイルのオープンに失敗しました。", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
@@ -288,32 +287,32 @@ Public Class frmExam
         Dim msg As New dlgMessage
 
         'メッセージの表示処理
-        Dim IeHwnd As IntPtr = IntPtr.Zero
+        Dim BlockingHwnd As IntPtr = IntPtr.Zero
 
         '処理前にフォームを操作無効にする
         _OfcApp.Enabled = False
 
         'ブラウザがあればメッセージを表示
         If _OfcApp.IeHwndList.Count > 0 Then
-            IeHwnd = _OfcApp.IeHwndList.Item(0)
+            BlockingHwnd = _OfcApp.IeHwndList.Item(0)
             msg.ShowDialog("Internet Explorerを一旦終了して、この操作を行ってください。", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         'PDFがあればメッセージを表示
         If _OfcApp.AcrobatHwndList.Count > 0 Then
-            IeHwnd = _OfcApp.AcrobatHwndList.Item(0)
+            BlockingHwnd = _OfcApp.AcrobatHwndList.Item(0)
             msg.ShowDialog("Adobe ReaderまたはAdobe Acrobatを一旦終了して、この操作を行ってください。", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         'XpsViewerがあればメッセージを表示
         If _OfcApp.XpsViewerHwndList.Count > 0 Then
-            IeHwnd = _OfcApp.XpsViewerHwndList.Item(0)
+            BlockingHwnd = _OfcApp.XpsViewerHwndList.Item(0)
             msg.ShowDialog("XPSビューアーを一旦終了して、この操作を行ってください。", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         'ヘルプウィンドウがあればメッセージを表示
         If _OfcApp.HelpHwndList.Count > 0 Then
-            IeHwnd = _OfcApp.HelpHwndList.Item(0)
+            BlockingHwnd = _OfcApp.HelpHwndList.Item(0)
             msg.ShowDialog("ヘルプウィンドウを一旦終了して、この操作を行ってください。", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
@@ -321,7 +320,7 @@ Public Class frmExam
         Dim DlgHwnd As IntPtr = _OfcApp.GetDialogBox()
         ' For IntPtr, Nothing compares as IntPtr.Zero.
         If DlgHwnd <> Nothing Then
-            IeHwnd = DlgHwnd
+            BlockingHwnd = DlgHwnd
             msg.ShowDialog("学習中の" & clsMos.TextName & "のダイアログボックスを閉じてから、" & vbNewLine & _
                            "この操作を行ってください。", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
@@ -333,11 +332,11 @@ Public Class frmExam
         _OfcApp.Enabled = True
 
         'ダイアログがあるならメイン画面にFocusを移動
-        If IeHwnd <> IntPtr.Zero Then
-            If clsWinApi.IsWindow(IeHwnd) = 0 Then
+        If BlockingHwnd <> IntPtr.Zero Then
+            If clsWinApi.IsWindow(BlockingHwnd) = 0 Then
 
             Else
-                clsWinApi.SetForegroundWindow(IeHwnd)
+                clsWinApi.SetForegroundWindow(BlockingHwnd)
             End If
 
             Return False

@@ -182,7 +182,6 @@ Public Class frmResult
         BarGraph.GridColor = Color.FromArgb(170, 170, 170)
         BarGraph.BarTexture = GetImageFromFile("bg_graph_large.png")
 
-        Dim NumberImage() As Image
         Dim NumberP As Image
         Dim NumberImageArry(9) As Image
         NumberImageArry(0) = GetImageFromFile("img_num0_large.png")
@@ -195,9 +194,8 @@ Public Class frmResult
         NumberImageArry(7) = GetImageFromFile("img_num7_large.png")
         NumberImageArry(8) = GetImageFromFile("img_num8_large.png")
         NumberImageArry(9) = GetImageFromFile("img_num9_large.png")
-        NumberImage = NumberImageArry
         NumberP = GetImageFromFile("img_nump_large.png")
-        BarGraph.SetNumberImageList(NumberImage, NumberP)
+        BarGraph.SetNumberImageList(NumberImageArry, NumberP)
 
         '割合のセット
         BarGraph.WriteGraph(Me._StartMenu.Exam.GetAnswerRate)
@@ -449,30 +447,30 @@ Public Class frmResult
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub ucQuestResult_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim UST As ucPictureButtonPanel = DirectCast(sender, ucPictureButtonPanel)
-        Dim IsLeft As Integer
+        Dim ClickedButton As ucPictureButtonPanel = DirectCast(sender, ucPictureButtonPanel)
+        Dim CaseIndex As Integer
         Dim ucQuest As ucResultQuest
 
         ' Assumes the clicked button sits two levels below its ucResultQuest row. Any other
         ' nesting makes this cast throw.
-        ucQuest = CType(UST.Parent.Parent, ucResultQuest)
+        ucQuest = CType(ClickedButton.Parent.Parent, ucResultQuest)
 
         ' The button name selects the value passed to dlgAnswer: pbpResult2 gives 1, pbpResult3
         ' gives 2, anything else gives 0.
-        Select Case UST.Name
+        Select Case ClickedButton.Name
 
             Case "pbpResult2"
-                IsLeft = 1
+                CaseIndex = 1
 
             Case "pbpResult3"
-                IsLeft = 2
+                CaseIndex = 2
 
             Case Else
-                IsLeft = 0
+                CaseIndex = 0
         End Select
 
         '表示ダイアログ
-        Dim Answer As New dlgAnswer(ucQuest.QuestIndex, IsLeft, False)
+        Dim Answer As New dlgAnswer(ucQuest.QuestIndex, CaseIndex, False)
         Answer.ShowDialog()
         Answer.Dispose()
     End Sub
@@ -500,24 +498,23 @@ Public Class frmResult
         ' event.
         If Me.LastWidth = Me.Width _
             And Me.LastHeight = Me.Height Then
-            Dim Barai As Integer
+            Dim AvailableHeight As Integer
 
             Dim i As Integer
 
             Dim Pedding As Integer
-            Dim TotalHeight, AllHeight As Integer
-            Dim BeforeWidth, AllWidth As Integer
+            Dim TotalHeight, QuestRowCount As Integer
             Dim HeaderHeight As Integer
             Dim QuestTop As Integer
 
             Pedding = 5
 
             'レート表示パネルの高さを調整
-            Barai = Me.pnlBody.ClientSize.Height - picExamName.Height - (Pedding * 4)
+            AvailableHeight = Me.pnlBody.ClientSize.Height - picExamName.Height - (Pedding * 4)
             ' Body height, less the exam name strip and four paddings, is split in the designer
             ' ratio 258 : 284, so TotalHeight is 542. With the designer body height of 584 and a
-            ' name strip of 16, Barai is 548, which gives a rate panel of 261 and quest lists of
-            ' 287.
+            ' name strip of 16, AvailableHeight is 548, which gives a rate panel of 261 and quest
+            ' lists of 287.
             TotalHeight = Me._InitRateHeight + Me._InitQuestListHeight
             ' Guards the two divisions below against a zero total.
             If TotalHeight > 0 Then
@@ -525,13 +522,13 @@ Public Class frmResult
                 Me.pnlRate.Top = Pedding
                 ' CType from Double to Integer rounds to the nearest value rather than truncating.
                 ' For example, 260.85 becomes 261.
-                Me.pnlRate.Height = CType(Barai * (Me._InitRateHeight / TotalHeight), Integer)
+                Me.pnlRate.Height = CType(AvailableHeight * (Me._InitRateHeight / TotalHeight), Integer)
                 Me.pnlStandardList.Top = Pedding
                 Me.pnlStandardList.Height = Me.pnlRate.Height
 
                 Me.picExamName.Top = Me.pnlRate.Bottom + Pedding
                 Me.pnlQuestList1.Top = Me.picExamName.Bottom + Pedding
-                Me.pnlQuestList1.Height = CType(Barai * (Me._InitQuestListHeight / TotalHeight), Integer)
+                Me.pnlQuestList1.Height = CType(AvailableHeight * (Me._InitQuestListHeight / TotalHeight), Integer)
                 Me.pnlQuestList2.Top = Me.picExamName.Bottom + Pedding
                 Me.pnlQuestList2.Height = Me.pnlQuestList1.Height
             End If
@@ -561,27 +558,27 @@ Public Class frmResult
             Next
             ' Each list holds exactly one header, so every other control counts as a row. The rows
             ' are then restacked top to bottom from just under the header.
-            AllHeight = Me.pnlQuestList1.Controls.Count - 1
+            QuestRowCount = Me.pnlQuestList1.Controls.Count - 1
             QuestTop = HeaderHeight
 
             For i = 0 To Me.pnlQuestList1.Controls.Count - 1
                 If Me.pnlQuestList1.Controls(i).GetType.Name = GetType(ucResultQuest).Name Then
                     Me.pnlQuestList1.Controls(i).Top = QuestTop
                     '全体の枠の高さ-ヘッダーの高さ ÷　問題数
-                    Me.pnlQuestList1.Controls(i).Height = Math.Floor((Me.pnlQuestList1.ClientSize.Height - HeaderHeight) / AllHeight)
+                    Me.pnlQuestList1.Controls(i).Height = Math.Floor((Me.pnlQuestList1.ClientSize.Height - HeaderHeight) / QuestRowCount)
                     QuestTop = Me.pnlQuestList1.Controls(i).Bottom
                 End If
             Next
 
             ' HeaderHeight measured in the first list is reused here, since both lists get a
             ' header of the same type.
-            AllHeight = Me.pnlQuestList2.Controls.Count - 1
+            QuestRowCount = Me.pnlQuestList2.Controls.Count - 1
             QuestTop = HeaderHeight
             For i = 0 To Me.pnlQuestList2.Controls.Count - 1
                 If Me.pnlQuestList2.Controls(i).GetType.Name = GetType(ucResultQuest).Name Then
                     Me.pnlQuestList2.Controls(i).Top = QuestTop
                     '全体の枠の高さ-ヘッダーの高さ ÷　問題数
-                    Me.pnlQuestList2.Controls(i).Height = Math.Floor((Me.pnlQuestList2.ClientSize.Height - HeaderHeight) / AllHeight)
+                    Me.pnlQuestList2.Controls(i).Height = Math.Floor((Me.pnlQuestList2.ClientSize.Height - HeaderHeight) / QuestRowCount)
                     QuestTop = Me.pnlQuestList2.Controls(i).Bottom
                 End If
             Next
