@@ -183,10 +183,7 @@ Public Class clsBackup
             containerListRoot = xmlDoc.CreateElement("questContainer")
             containerListRoot.SetAttribute("reviewMode", CStr(CInt(reviewMode)))
 
-            Dim lastIdx As Int32
-
-            lastIdx = questContainerList.Count - 1
-            For idx As Int32 = 0 To lastIdx
+            For idx As Int32 = 0 To questContainerList.Count - 1
                 Dim container As XmlElement
 
                 container = questContainerList(idx).GetResultXml(xmlDoc)

@@ -102,8 +102,7 @@ Public Class clsExamTimer
         End If
         Dim minutes As Long = CType(Fix(timeSec / 60), Long)
         Dim seconds As Long = timeSec Mod 60
-        Dim rc As String = String.Format("{0:00}:{1:00}", minutes, seconds)
-        Return rc
+        Return String.Format("{0:00}:{1:00}", minutes, seconds)
     End Function
 
     Private Function _GetPassedSecond() As Long

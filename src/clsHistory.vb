@@ -243,10 +243,6 @@ Public Class clsHistory
     Private Shared Function _DeleteExamXml(ByVal xmlDoc As XmlDocument, ByVal StartDate As String) As Boolean
         Dim ret As Boolean = True
         Try
-            Dim targetList As List(Of String)
-
-            targetList = New List(Of String)
-
             Dim xmlHistoryRoot As XmlNode
             Dim targetNode As XmlNode
 

@@ -116,11 +116,10 @@ Public MustInherit Class clsMosBase
 
     Public Shared Function GetQuestText(ByVal quest As clsExamQuest) As String
         Dim text As String = quest.Lead
-        Dim lastIndex As Integer = quest.CaseList.Count - 1
         ' Each case goes on its own line after the lead. With no cases only the lead is returned.
         For Each examCase As clsExamCase In quest.CaseList
             '選択問題は改行を先頭に付加
-            text += vbCrLf & String.Format("{0}", examCase.Quest)
+            text += vbCrLf & examCase.Quest
         Next
 
         Return text

@@ -160,8 +160,6 @@ Public Class clsRegistryWOW64_64Key
 					If statusCode = ERROR_SUCCESS Then
 						
 						'Get null-terminated string
-						strData = Space(256)
-						
 						' Text up to the first null is returned, read in the system code page that
 						' the ANSI API writes.
 						strData = System.Text.Encoding.Default.GetString(byData)

@@ -210,7 +210,6 @@ Public Class ucAnswer
     End Function
 
     Private Function _GetImageFilePath() As String
-        Dim rtn As String
         Dim dir As String
         Dim imgfile As String = ""
         Dim imgStep As Short = _AnswerStep + 1
@@ -221,12 +220,10 @@ Public Class ucAnswer
 
         dir = Path.Combine(Me._GetAnswerFilesPath, "images")
         imgfile = String.Format("{0:0}-{1:00}-{2:0}-{3:00}.png", _ExamNo, _QuestNo, _CaseNo, imgStep)
-        rtn = Path.Combine(dir, imgfile)
-        Return rtn
+        Return Path.Combine(dir, imgfile)
     End Function
 
     Private Function _GetSoundFilePath() As String
-        Dim rtn As String
         Dim dir As String
         Dim sndfile As String = ""
         Dim sndstep As Short = _AnswerStep + 1
@@ -235,8 +232,7 @@ Public Class ucAnswer
         If sndstep >= _AnswerStepQuantity Then sndstep = clsMosBase.FinalAnswerNo
         dir = Path.Combine(Me._GetAnswerFilesPath, "sounds")
         sndfile = String.Format("{0:0}-{1:00}-{2:0}-{3:00}.mp3", _ExamNo, _QuestNo, _CaseNo, sndstep)
-        rtn = Path.Combine(dir, sndfile)
-        Return rtn
+        Return Path.Combine(dir, sndfile)
     End Function
 
     Private Function _GetAnswerFilesPath() As String
