@@ -132,7 +132,7 @@ Public Class clsBackup
             rootNode = clsXml.GetRootNode(xmlDoc)
             containerListRoot = rootNode("questContainer")
 
-            ' Stored as the integer value of the enum, as written at 460.
+            ' Stored as the integer value of the enum, as WriteBackupXml writes it.
             ret = CType(CInt(containerListRoot.Attributes.GetNamedItem("reviewMode").Value), frmExam.ReviewModes)
 
         Catch ex As System.Xml.XmlException

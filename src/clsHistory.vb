@@ -269,7 +269,7 @@ Public Class clsHistory
         key.Clear()
         For Each examKey As String In Me.ExamList.Items.Keys
             key.Add(examKey)
-            ' The same inner dictionaries are stored, so clearing the outer one at 256 leaves them
+            ' The same inner dictionaries are stored, so clearing the outer one below leaves them
             ' intact.
             examSortWork.Items.Add(examKey, Me.ExamList.Items(examKey))
         Next
