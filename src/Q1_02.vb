@@ -21,17 +21,17 @@ Public Class Q1_02
                 For Each s As Microsoft.Office.Interop.Word.Style In _Word.App.ActiveDocument.Styles
                     Select Case s.NameLocal
                         Case "目次 1"
-                            r.AddResult(CInt(s.Font.Color) = -16777216)
+                            r.AddResult(s.Font.Color = Microsoft.Office.Interop.Word.WdColor.wdColorAutomatic)
                             r.AddResult(CInt(s.Font.Bold) = True)
                             r.AddResult(CInt(s.Font.Italic) = False)
                             r.AddResult(s.Font.Size = 10)
                         Case "目次 2"
-                            r.AddResult(CInt(s.Font.Color) = -16777216)
+                            r.AddResult(s.Font.Color = Microsoft.Office.Interop.Word.WdColor.wdColorAutomatic)
                             r.AddResult(CInt(s.Font.Bold) = False)
                             r.AddResult(CInt(s.Font.Italic) = False)
                             r.AddResult(s.Font.Size = 10)
                         Case "目次 3"
-                            r.AddResult(CInt(s.Font.Color) = -16777216)
+                            r.AddResult(s.Font.Color = Microsoft.Office.Interop.Word.WdColor.wdColorAutomatic)
                             r.AddResult(CInt(s.Font.Bold) = False)
                             r.AddResult(CInt(s.Font.Italic) = True)
                             r.AddResult(s.Font.Size = 10)

@@ -4,8 +4,8 @@ Public Class Q1_12
     Protected Overrides Function Mark1() As Boolean
         Dim Result As New clsResult
         Try
-            ' Compatibility mode 14 is Word 2010 mode, and any older mode fails.
-            Result.AddResult(_Word.App.ActiveDocument.CompatibilityMode = 14)
+            ' Any older mode fails.
+            Result.AddResult(_Word.App.ActiveDocument.CompatibilityMode = Microsoft.Office.Interop.Word.WdCompatibilityMode.wdWord2010)
         Catch ex As Exception
             Result.AddResult(False)
         End Try

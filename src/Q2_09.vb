@@ -12,7 +12,7 @@ Public Class Q2_09
     Public Overrides Sub AfterLoad()
         _TmpViewType = _Word.App.ActiveWindow.View.Type
         _TmpRevisionsMode = _Word.App.ActiveWindow.View.RevisionsMode
-        _Word.App.ActiveWindow.View.RevisionsMode = 0
+        _Word.App.ActiveWindow.View.RevisionsMode = Microsoft.Office.Interop.Word.WdRevisionsMode.wdBalloonRevisions
         _TmpDisplayRulers = _Word.App.ActiveWindow.DisplayRulers
         _Word.App.ActiveWindow.DisplayRulers = False
 

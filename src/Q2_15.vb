@@ -9,7 +9,7 @@ Public Class Q2_15
         _TmpViewType = _Word.App.ActiveWindow.View.Type
         ' The view type and the revisions mode are saved here and put back in BeforeClose.
         _TmpRevisionsMode = _Word.App.ActiveWindow.View.RevisionsMode
-        _Word.App.ActiveWindow.View.RevisionsMode = 1
+        _Word.App.ActiveWindow.View.RevisionsMode = Microsoft.Office.Interop.Word.WdRevisionsMode.wdInLineRevisions
 
         MyBase.AfterLoad()
     End Sub

@@ -24,8 +24,8 @@ Public Class Q3_03
             ' turns that into a failed mark. Any of the three pages is accepted.
             TextRange = pRange.Text.Substring(0, 6)
             res.AddResult(TextRange = " 1 / 3" Or TextRange = " 2 / 3" Or TextRange = " 3 / 3")
-            res.AddResult(pRange.Font.BoldBi = 9999999)
-            res.AddResult(pRange.Font.Size = 9999999)
+            res.AddResult(pRange.Font.BoldBi = WdConstants.wdUndefined)
+            res.AddResult(pRange.Font.Size = WdConstants.wdUndefined)
             res.AddResult(pRange.Font.Name = "Century")
             res.AddResult(pRange.Font.NameFarEast = "ＭＳ 明朝")
             res.AddResult(pRange.Paragraphs.Alignment = WdParagraphAlignment.wdAlignParagraphJustify)

@@ -88,8 +88,7 @@ Public Class Q3_23
             TmpResult.AddResult(TmpTable.Cell(2, 2).Borders(Word.WdBorderType.wdBorderLeft).LineStyle = Word.WdLineStyle.wdLineStyleNone)
             ' The colors are compared as raw values, so only this exact color passes.
             TmpResult.AddResult(TmpTable.Cell(3, 3).Borders(Word.WdBorderType.wdBorderBottom).Color = -587137025)
-            ' -16777216 is Word's automatic color value.
-            TmpResult.AddResult(TmpTable.Cell(4, 4).Borders(Word.WdBorderType.wdBorderLeft).Color = -16777216)
+            TmpResult.AddResult(TmpTable.Cell(4, 4).Borders(Word.WdBorderType.wdBorderLeft).Color = Word.WdColor.wdColorAutomatic)
             TmpResult.AddResult(TmpTable.Cell(5, 5).Range.Font.ColorIndex = Word.WdColorIndex.wdAuto)
             TmpResult.AddResult(TmpTable.Cell(6, 6).Range.Font.ColorIndex = Word.WdColorIndex.wdAuto)
             TmpResult.AddResult(TmpTable.Cell(7, 7).Range.Font.Name = "Century")

@@ -14,8 +14,7 @@ Public Class Q3_25
             Dim paragraph As Word.Paragraph = _Word.App.ActiveDocument.Paragraphs(4)
             TmpResult.AddResult(paragraph.Range.Bold = False)   '標準
             TmpResult.AddResult(CompStr(paragraph.Range.Text, "社員旅行のお知らせ"))
-            ' -16777216 is Word's automatic color value.
-            TmpResult.AddResult(paragraph.Range.Font.TextColor.RGB = -16777216)   '自動
+            TmpResult.AddResult(paragraph.Range.Font.TextColor.RGB = Word.WdColor.wdColorAutomatic)   '自動
             TmpResult.AddResult(paragraph.Alignment = Word.WdParagraphAlignment.wdAlignParagraphJustify)    '両端揃え
             TmpResult.AddResult(paragraph.Range.Underline = Word.WdUnderline.wdUnderlineNone)   '下線なし
             TmpResult.AddResult(paragraph.Range.Font.Name = "ＭＳ 明朝")

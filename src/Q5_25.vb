@@ -86,16 +86,16 @@ Public Class Q5_25
                         res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
-                        ' 9999999 is Word's wdUndefined, which Word returns when the range mixes
-                        ' values. So this check, and any size or bold check against 9999999,
-                        ' passes only when that value is not uniform across the paragraph.
-                        res.AddResult(th.Range.Font.Color = 9999999)    '自動
+                        ' Word returns wdUndefined when the range mixes values. So this check, and
+                        ' any size or bold check against wdUndefined, passes only when that value
+                        ' is not uniform across the paragraph.
+                        res.AddResult(th.Range.Font.Color = WdConstants.wdUndefined)    '自動
                         res.AddResult(th.Range.Font.Size = 12)
                         res.AddResult(th.Range.Font.Spacing = 0)
                         res.AddResult(th.Range.Font.Italic = 0)
-                        res.AddResult(th.Range.Font.Bold = 9999999)     '標準
+                        res.AddResult(th.Range.Font.Bold = WdConstants.wdUndefined)     '標準
                         res.AddResult(th.Range.Case = -1)               '指定なし
-                        res.AddResult(th.Borders.OutsideColor = -16777216)
+                        res.AddResult(th.Borders.OutsideColor = WdColor.wdColorAutomatic)
                         res.AddResult(th.Borders.OutsideLineStyle = WdLineStyle.wdLineStyleNone)
                         res.AddResult(clsOfficeQuest.CompStr(th.Range.Font.Name, "ＭＳ Ｐゴシック"))
                         Cnt += 1
@@ -108,14 +108,13 @@ Public Class Q5_25
                         res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
-                        ' -16777216 is Word's automatic colour value.
-                        res.AddResult(th.Range.Font.Color = -16777216)    '黒
-                        res.AddResult(th.Range.Font.Size = 9999999)         '標準
+                        res.AddResult(th.Range.Font.Color = WdColor.wdColorAutomatic)    '黒
+                        res.AddResult(th.Range.Font.Size = WdConstants.wdUndefined)         '標準
                         res.AddResult(th.Range.Font.Spacing = 0)
                         res.AddResult(th.Range.Font.Italic = 0)
                         res.AddResult(th.Range.Font.Bold = 0)
                         res.AddResult(th.Range.Case = -1)               '指定なし
-                        res.AddResult(th.Borders.OutsideColor = -16777216)
+                        res.AddResult(th.Borders.OutsideColor = WdColor.wdColorAutomatic)
                         res.AddResult(th.Borders.OutsideLineStyle = WdLineStyle.wdLineStyleNone)
                         res.AddResult(clsOfficeQuest.CompStr(th.Range.Font.Name, ""))
                         Cnt += 1
@@ -126,13 +125,13 @@ Public Class Q5_25
                         res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
-                        res.AddResult(th.Range.Font.Color = -16777216)    '黒
+                        res.AddResult(th.Range.Font.Color = WdColor.wdColorAutomatic)    '黒
                         res.AddResult(th.Range.Font.Size = 10.5)
                         res.AddResult(th.Range.Font.Spacing = 0)
                         res.AddResult(th.Range.Font.Italic = 0)
                         res.AddResult(th.Range.Font.Bold = 0)
                         res.AddResult(th.Range.Case = -1)               '指定なし
-                        res.AddResult(th.Borders.OutsideColor = -16777216)
+                        res.AddResult(th.Borders.OutsideColor = WdColor.wdColorAutomatic)
                         res.AddResult(th.Borders.OutsideLineStyle = WdLineStyle.wdLineStyleNone)
                         res.AddResult(clsOfficeQuest.CompStr(th.Range.Font.Name, ""))
                         Cnt += 1
@@ -144,13 +143,13 @@ Public Class Q5_25
                         res.AddResult(th.LineSpacing = 13.7F)
                         res.AddResult(th.LineSpacingRule = WdLineSpacing.wdLineSpaceMultiple)
                         res.AddResult(th.SpaceAfter = 9)
-                        res.AddResult(th.Range.Font.Color = -16777216)    '黒
-                        res.AddResult(th.Range.Font.Size = 9999999)         '標準
+                        res.AddResult(th.Range.Font.Color = WdColor.wdColorAutomatic)    '黒
+                        res.AddResult(th.Range.Font.Size = WdConstants.wdUndefined)         '標準
                         res.AddResult(th.Range.Font.Spacing = 0)
                         res.AddResult(th.Range.Font.Italic = 0)
-                        res.AddResult(th.Range.Font.Bold = 9999999)
+                        res.AddResult(th.Range.Font.Bold = WdConstants.wdUndefined)
                         res.AddResult(th.Range.Case = -1)               '指定なし
-                        res.AddResult(th.Borders.OutsideColor = -16777216)
+                        res.AddResult(th.Borders.OutsideColor = WdColor.wdColorAutomatic)
                         res.AddResult(th.Borders.OutsideLineStyle = WdLineStyle.wdLineStyleNone)
                         res.AddResult(clsOfficeQuest.CompStr(th.Range.Font.Name, ""))
                         Cnt += 1
@@ -168,7 +167,7 @@ Public Class Q5_25
                         res.AddResult(th.Range.Font.Italic = 0)
                         res.AddResult(th.Range.Font.Bold = 0)
                         res.AddResult(th.Range.Case = -1)               '指定なし
-                        res.AddResult(th.Borders.OutsideColor = -16777216)
+                        res.AddResult(th.Borders.OutsideColor = WdColor.wdColorAutomatic)
                         res.AddResult(th.Borders.OutsideLineStyle = WdLineStyle.wdLineStyleNone)
                         res.AddResult(clsOfficeQuest.CompStr(th.Range.Font.Name, "HG創英角ﾎﾟｯﾌﾟ体"))
                         Cnt += 1
