@@ -22,18 +22,18 @@ Public Class Q1_02
                     Select Case s.NameLocal
                         Case "目次 1"
                             r.AddResult(s.Font.Color = Microsoft.Office.Interop.Word.WdColor.wdColorAutomatic)
-                            r.AddResult(CInt(s.Font.Bold) = True)
-                            r.AddResult(CInt(s.Font.Italic) = False)
+                            r.AddResult(s.Font.Bold = True)
+                            r.AddResult(s.Font.Italic = False)
                             r.AddResult(s.Font.Size = 10)
                         Case "目次 2"
                             r.AddResult(s.Font.Color = Microsoft.Office.Interop.Word.WdColor.wdColorAutomatic)
-                            r.AddResult(CInt(s.Font.Bold) = False)
-                            r.AddResult(CInt(s.Font.Italic) = False)
+                            r.AddResult(s.Font.Bold = False)
+                            r.AddResult(s.Font.Italic = False)
                             r.AddResult(s.Font.Size = 10)
                         Case "目次 3"
                             r.AddResult(s.Font.Color = Microsoft.Office.Interop.Word.WdColor.wdColorAutomatic)
-                            r.AddResult(CInt(s.Font.Bold) = False)
-                            r.AddResult(CInt(s.Font.Italic) = True)
+                            r.AddResult(s.Font.Bold = False)
+                            r.AddResult(s.Font.Italic = True)
                             r.AddResult(s.Font.Size = 10)
                     End Select
                 Next

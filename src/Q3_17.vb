@@ -37,11 +37,11 @@ Public Class Q3_17
                 Select Case Style.NameLocal
                     Case "目次 1"
                         ' Only level 2 must carry this color, so coloring all three levels fails.
-                        Result.AddResult(Not CInt(Style.Font.Color) = -738131969)
+                        Result.AddResult(Not Style.Font.Color = -738131969)
                     Case "目次 2"
-                        Result.AddResult(CInt(Style.Font.Color) = -738131969)
+                        Result.AddResult(Style.Font.Color = -738131969)
                     Case "目次 3"
-                        Result.AddResult(Not CInt(Style.Font.Color) = -738131969)
+                        Result.AddResult(Not Style.Font.Color = -738131969)
                 End Select
             Next
 
