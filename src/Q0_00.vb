@@ -7,7 +7,6 @@ Public Class Q0_00
     ''' a coin flip.
     ''' </summary>
     Protected Overrides Function Mark1() As Boolean
-        _r = Nothing
         _r = New Random(DateTime.Now.GetHashCode())
         Return _r.[Next](0, 2) = 1
     End Function

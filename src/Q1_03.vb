@@ -22,8 +22,7 @@ Public Class Q1_03
             '新しいXPath式の作成
             Dim xn As XmlNode = xd.SelectSingleNode("//a:theme", nsManager)
             ' A missing theme node or name attribute throws and is counted as a failure.
-            Dim txa As String = xn.Attributes("name").Value
-            r.AddResult(BeginWith(txa, "アーバン") = False)
+            r.AddResult(BeginWith(xn.Attributes("name").Value, "アーバン") = False)
             Dim xn2 As XmlNode = xn.SelectSingleNode("./a:themeElements/a:clrScheme", nsManager)
             r.AddResult(CompStr(xn2.Attributes("name").Value, "アーバン") = False)
             xn2 = xn.SelectSingleNode("./a:themeElements/a:fontScheme", nsManager)

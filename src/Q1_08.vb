@@ -21,8 +21,7 @@ Public Class Q1_08
     Public Overrides Sub AfterOpen()
         _Word.App.CommandBars.Item("Clip Art").Visible = False
         Me._TmpClipSearchString = clsOfficeQuest.GetClipSearchString
-        Dim TmpClipSearchString As String = ""
-        Call clsOfficeQuest.SetClipSearchString(TmpClipSearchString)
+        Call clsOfficeQuest.SetClipSearchString("")
         MyBase.AfterOpen()
     End Sub
     ''' <summary>

@@ -49,10 +49,9 @@ Public Class Q1_25
                                                           New String() {"中田　麻美", "mami@xx.xx.xx"}, _
                                                           New String() {"浦川　奈々", "nana-u@xx.xx.xx"}}
 
-            Dim Data As String()() = TestData
             Dim HasLoad As Boolean = False
             Dim oParas As Word.Paragraphs = _Word.App.ActiveDocument.Paragraphs
-            For Each Item As String() In Data
+            For Each Item As String() In TestData
                 If oParas(2).Range.Text.Trim = Item(0) & "様" And _
                     oParas(3).Range.Text.Trim = "（" & Item(1) & "）" Then
                     HasLoad = True

@@ -12,8 +12,7 @@ Public Class Q4_12
     Public Overrides Sub AfterOpen()
         _Word.App.CommandBars("Clip Art").Visible = False
         _TmpClipSearchString = clsOfficeQuest.GetClipSearchString()
-        Dim n As String = ""
-        clsOfficeQuest.SetClipSearchString(n)
+        clsOfficeQuest.SetClipSearchString("")
         MyBase.AfterOpen()
     End Sub
 

@@ -52,9 +52,6 @@ Public Class Q5_17
         Dim aryResult As New clsResult
 
         Try
-            Dim selObj As Word.Selection
-
-            selObj = _Word.App.Selection
             ' The browse target is checked separately from the footnote count.
             aryResult.AddResult(_Word.App.Browser.Target = Word.WdBrowseTarget.wdBrowseFootnote)
 
