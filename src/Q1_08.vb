@@ -62,17 +62,17 @@ Public Class Q1_08
                                                 "//w:document/w:body/w:sectPr/w:titlePg", _
                                                 [NameSpace])))
             ' (c)
-            Dim TmpRefEvenNode As XmlNode = OpenDocXml.SelectSingleNode( _
+            Dim TmpRefDefaultNode As XmlNode = OpenDocXml.SelectSingleNode( _
                                                 "//w:document/w:body/w:sectPr/w:footerReference[@w:type='default']", _
                                                 [NameSpace])
             ' A missing default footer reference passes. Otherwise the referenced footer part must
             ' contain only empty paragraphs.
-            If IsNothing(TmpRefEvenNode) Then
+            If IsNothing(TmpRefDefaultNode) Then
                 Result.AddResult(True)
             Else
                 ' Each link that cannot be resolved adds a passing result rather than a failing
                 ' one: r:id, then relationship, then Target, then footer part.
-                Dim RefId As XmlAttribute = TmpRefEvenNode.Attributes("r:id")
+                Dim RefId As XmlAttribute = TmpRefDefaultNode.Attributes("r:id")
                 Dim TmpRefTarget As XmlNode = Nothing
                 Dim Target As XmlAttribute = Nothing
                 Dim TmpFooterNode As XmlNode = Nothing
@@ -164,7 +164,7 @@ Public Class Q1_08
                     TmpMatchCount = 0
                     ' A table's paragraphs are counted only if it has these table look flags and a
                     ' row from that session with the expected theme shading.
-                    Dim TmpHaderElement As XmlNode = _
+                    Dim TmpTableLook As XmlNode = _
                             TmpTable.SelectSingleNode( _
                                 "./w:tblPr/w:tblLook[@w:val='04A0'][@w:firstRow='1'][@w:lastRow='0'][@w:firstColumn='1'][@w:lastColumn='0'][@w:noHBand='0'][@w:noVBand='1']", _
                                 [NameSpace])
@@ -174,7 +174,7 @@ Public Class Q1_08
                     TargetColor = TmpTable.SelectSingleNode( _
                                     "./w:tr[@w:rsidR='" & TmpRSID & "']/w:tc/w:tcPr/w:shd[@w:val='clear'][@w:color='auto'][@w:fill='943634'][@w:themeFill='accent2'][@w:themeFillShade='BF']", _
                                     [NameSpace])
-                    If Not IsNothing(TmpHaderElement) And Not IsNothing(TargetColor) Then
+                    If Not IsNothing(TmpTableLook) And Not IsNothing(TargetColor) Then
                         ' A paragraph counts once for the bold, white PAGE field form and once for
                         ' the styled content-control text form. For example, one of each gives 2
                         ' and passes, while three matches give 3 and fail.
@@ -259,11 +259,11 @@ Public Class Q1_08
                 clsXml.AddNamespace([NameSpace])
                 InsertOpenDocXml.LoadXml(_Word.App.ActiveDocument.WordOpenXML())
                 Dim TmpDrawing As Boolean = False
-                For Each TmpSPRrPr As XmlNode In InsertOpenDocXml.SelectNodes( _
+                For Each TmpSpPr As XmlNode In InsertOpenDocXml.SelectNodes( _
                                                                 "//w:document/w:body/w:p/w:r/w:drawing/wp:inline/a:graphic/a:graphicData/pic:pic/pic:spPr", _
                                                                 [NameSpace])
                     ' rot is in 60000ths of a degree, so 600000 is a 10 degree rotation.
-                    If Not IsNothing(TmpSPRrPr.SelectSingleNode( _
+                    If Not IsNothing(TmpSpPr.SelectSingleNode( _
                                                 "./a:xfrm[@rot='600000']", _
                                                 [NameSpace])) Then
                         TmpDrawing = True

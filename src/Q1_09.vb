@@ -17,15 +17,15 @@ Public Class Q1_09
     Protected Overrides Function Mark1() As Boolean
         Dim Result As New clsResult
         Try
-            Dim EditTechCorrectionExists As Boolean = False
+            Dim CorrectionExceptionExists As Boolean = False
             For Each TmpOtherCorrectionsException As word.OtherCorrectionsException In _
                                 _Word.App.AutoCorrect.OtherCorrectionsExceptions
                 If TmpOtherCorrectionsException.Name = "midori" Then
-                    EditTechCorrectionExists = True
+                    CorrectionExceptionExists = True
                     Exit For
                 End If
             Next
-            Result.AddResult(EditTechCorrectionExists)
+            Result.AddResult(CorrectionExceptionExists)
 
         Catch ex As Exception
             Result.AddResult(False)

@@ -51,22 +51,22 @@ Public Class Q1_16
             Result.AddResult( _
                 clsOfficeQuest.BeginWith( _
                     TmpTheme.Attributes("name").Value, "Blog"))
-            Dim Tmpthemeにempent As XmlNode
-            Tmpthemeにempent = TmpTheme.SelectSingleNode( _
+            Dim TmpThemeElement As XmlNode
+            TmpThemeElement = TmpTheme.SelectSingleNode( _
                                     "./a:themeElements/a:clrScheme", [NameSpace])
             Result.AddResult( _
                 clsOfficeQuest.CompStr( _
-                    Tmpthemeにempent.Attributes("name").Value, "Blog"))
-            Tmpthemeにempent = TmpTheme.SelectSingleNode( _
+                    TmpThemeElement.Attributes("name").Value, "Blog"))
+            TmpThemeElement = TmpTheme.SelectSingleNode( _
                                     "./a:themeElements/a:fontScheme", [NameSpace])
             Result.AddResult( _
                 clsOfficeQuest.CompStr( _
-                    Tmpthemeにempent.Attributes("name").Value, "Blog"))
-            Tmpthemeにempent = TmpTheme.SelectSingleNode( _
+                    TmpThemeElement.Attributes("name").Value, "Blog"))
+            TmpThemeElement = TmpTheme.SelectSingleNode( _
                                     "./a:themeElements/a:fmtScheme", [NameSpace])
             Result.AddResult( _
                 clsOfficeQuest.CompStr( _
-                    Tmpthemeにempent.Attributes("name").Value, "Blog"))
+                    TmpThemeElement.Attributes("name").Value, "Blog"))
             Result.AddResult( _
                 _Word.App.ActiveWindow.View.Type = word.WdViewType.wdWebView)
         Catch ex As Exception

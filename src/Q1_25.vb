@@ -23,19 +23,19 @@ Public Class Q1_25
             ' name is accepted.
             Result.AddResult(oMailMerge.DataSource.TableName.StartsWith("SELECT * FROM `会員リスト` "))
 
-            Dim NameIsLeft As Boolean = False
+            Dim FieldsMatch As Boolean = False
             ' Exactly two merge fields are required. Quotes are stripped from the codes so quoted
             ' and unquoted field names compare the same way. Either order of the fields passes.
             If oMailMerge.Fields.Count = 2 Then
                 Dim Field1 As String = oMailMerge.Fields(1).Code.Text.Replace("""", "")
                 Dim Field2 As String = oMailMerge.Fields(2).Code.Text.Replace("""", "")
                 If clsOfficeQuest.CompStr(Field1, "MERGEFIELD 氏名") And clsOfficeQuest.CompStr(Field2, "MERGEFIELD 電子メールアドレス") Then
-                    NameIsLeft = True
+                    FieldsMatch = True
                 ElseIf clsOfficeQuest.CompStr(Field1, "MERGEFIELD 電子メールアドレス") And clsOfficeQuest.CompStr(Field2, "MERGEFIELD 氏名") Then
-                    NameIsLeft = True
+                    FieldsMatch = True
                 End If
             End If
-            Result.AddResult(NameIsLeft)
+            Result.AddResult(FieldsMatch)
 
 
             ' Paragraphs 2 and 3 must show one record from this list, which shows that the data

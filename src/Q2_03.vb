@@ -38,9 +38,9 @@ Public Class Q2_03
         Try
             Dim SearchText As String = clsOfficeQuest.GetClipSearchString()
             ' The search text must match and the online-search setting must read 2.
-            Dim IsOnline As Long = clsOfficeQuest.GetClipSearchOnline()
+            Dim ClipSearchOnline As Long = clsOfficeQuest.GetClipSearchOnline()
             Result.AddResult(clsOfficeQuest.CompStr(SearchText, "河"))
-            Result.AddResult(IsOnline = 2)
+            Result.AddResult(ClipSearchOnline = 2)
 
             If Result.IsRight Then
                 ' Exactly one inline picture is allowed, and it must start at character position

@@ -112,15 +112,15 @@ Public Class Q2_25
             ' The Find text passes as the "^t" code or as a literal tab: one UTF-16 character
             ' stored as bytes 09 00.
             Dim code As Byte() = System.Text.Encoding.Unicode.GetBytes(selection.Find.Text)
-            Dim code2 As New clsResult
+            Dim tabResult As New clsResult
             If code.Length = 2 Then
-                code2.AddResult(code(0) = &H9)
-                code2.AddResult(code(1) = &H0)
+                tabResult.AddResult(code(0) = &H9)
+                tabResult.AddResult(code(1) = &H0)
             Else
-                code2.AddResult(False)
+                tabResult.AddResult(False)
             End If
 
-            ret.AddResult(selection.Find.Text = "^t" Or code2.IsRight)
+            ret.AddResult(selection.Find.Text = "^t" Or tabResult.IsRight)
             ret.AddResult(selection.Find.Replacement.Text = "：")
 
             Dim pragraphs As Word.Paragraphs = _Word.App.ActiveDocument.Paragraphs

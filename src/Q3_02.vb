@@ -21,9 +21,9 @@ Public Class Q3_02
             Dim tmpDoc As Word.Document = Nothing
             ' Looks up the exam file by name among open documents rather than using
             ' ActiveDocument, so another active window does not change the result.
-            For Each tempWruddoc As Word.Document In _Word.App.Documents
-                If tempWruddoc.Name = _ExamQuest.FileName Then
-                    tmpDoc = tempWruddoc
+            For Each doc As Word.Document In _Word.App.Documents
+                If doc.Name = _ExamQuest.FileName Then
+                    tmpDoc = doc
                     Exit For
                 End If
             Next

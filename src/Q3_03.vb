@@ -13,7 +13,7 @@ Public Class Q3_03
 
         Dim res As New clsResult
         Dim pRange As Range
-        Dim TextRange As String
+        Dim pageNumberText As String
         Try
 
             'フッターのページ番号の書式を確認
@@ -22,8 +22,8 @@ Public Class Q3_03
             res.AddResult(pRange.Fields(1).Type = WdFieldType.wdFieldPage)
             ' Substring(0, 6) throws when the footer has fewer than six characters, and the Catch
             ' turns that into a failed mark. Any of the three pages is accepted.
-            TextRange = pRange.Text.Substring(0, 6)
-            res.AddResult(TextRange = " 1 / 3" Or TextRange = " 2 / 3" Or TextRange = " 3 / 3")
+            pageNumberText = pRange.Text.Substring(0, 6)
+            res.AddResult(pageNumberText = " 1 / 3" Or pageNumberText = " 2 / 3" Or pageNumberText = " 3 / 3")
             res.AddResult(pRange.Font.BoldBi = WdConstants.wdUndefined)
             res.AddResult(pRange.Font.Size = WdConstants.wdUndefined)
             res.AddResult(pRange.Font.Name = "Century")

@@ -11,39 +11,39 @@ Public Class Q3_10
         Dim res As New clsResult
         Dim tDoc As Word.Document
         Dim i As Integer
-        Dim StartA As Integer
+        Dim headingIndex As Integer
         Try
 
             tDoc = _Word.App.ActiveDocument
-            StartA = 0
+            headingIndex = 0
 
-            ' Finds the first paragraph matching the heading. StartA stays 0 when the heading is
+            ' Finds the first paragraph matching the heading. headingIndex stays 0 when the heading is
             ' absent.
             For i = 1 To tDoc.Paragraphs.Count
                 If CompStr(tDoc.Paragraphs(i).Range.Text, "◆受信した電子メール") Then
-                    StartA = i
+                    headingIndex = i
                     Exit For
                 End If
             Next
 
-            ' The StartA - 3 lookup needs an index of at least 4. A value below 32 fails without
+            ' The headingIndex - 3 lookup needs an index of at least 4. A value below 32 fails without
             ' reading those paragraphs.
-            If StartA >= 32 Then
+            If headingIndex >= 32 Then
                 '改ページの確認
                 Dim tmp() As Byte
-                res.AddResult(CompStr(tDoc.Paragraphs(StartA - 3).Range.Text, "メールソフトによっては、HTML形式のメッセージが送受信できるものとそうでないものがあります。HTML形式の電子メールを送信する場合は、相手に確認をとってから送信しましょう。"))
-                res.AddResult(CompStr(tDoc.Paragraphs(StartA - 2).Range.Text, " "))
+                res.AddResult(CompStr(tDoc.Paragraphs(headingIndex - 3).Range.Text, "メールソフトによっては、HTML形式のメッセージが送受信できるものとそうでないものがあります。HTML形式の電子メールを送信する場合は、相手に確認をとってから送信しましょう。"))
+                res.AddResult(CompStr(tDoc.Paragraphs(headingIndex - 2).Range.Text, " "))
 
                 ' Two UTF-16 characters take 4 bytes. The first byte must be 12, the manual
                 ' page-break character, ahead of the paragraph mark.
-                tmp = System.Text.Encoding.Unicode.GetBytes(tDoc.Paragraphs(StartA - 1).Range.Text)
+                tmp = System.Text.Encoding.Unicode.GetBytes(tDoc.Paragraphs(headingIndex - 1).Range.Text)
                 If tmp.Length = 4 Then
                     res.AddResult(tmp(0) = 12)
                 Else
                     res.AddResult(False)
                 End If
 
-                res.AddResult(CompStr(tDoc.Paragraphs(StartA).Range.Text, "◆受信した電子メール"))
+                res.AddResult(CompStr(tDoc.Paragraphs(headingIndex).Range.Text, "◆受信した電子メール"))
 
                 ' A section break would raise the section count, so exactly one section is
                 ' required.
@@ -65,21 +65,21 @@ Public Class Q3_10
         Dim res As New clsResult
 
         Try
-            Dim us_c As TablesOfContents
+            Dim toc As TablesOfContents
             Dim ps As Word.Paragraphs
             '目次の設定
-            us_c = _Word.App.ActiveDocument.TablesOfContents
+            toc = _Word.App.ActiveDocument.TablesOfContents
             ' Only the first contents table is checked. A document without one throws and fails
             ' the mark.
-            res.AddResult(us_c.Item(1).IncludePageNumbers)
-            res.AddResult(us_c.Item(1).LowerHeadingLevel = 3)
-            res.AddResult(us_c.Item(1).UpperHeadingLevel = 1)
-            res.AddResult(us_c.Item(1).TabLeader = WdTabLeader.wdTabLeaderLines)
-            res.AddResult(Not us_c.Item(1).UseFields)
-            res.AddResult(us_c.Item(1).UseHeadingStyles)
-            res.AddResult(us_c.Item(1).UseHyperlinks)
+            res.AddResult(toc.Item(1).IncludePageNumbers)
+            res.AddResult(toc.Item(1).LowerHeadingLevel = 3)
+            res.AddResult(toc.Item(1).UpperHeadingLevel = 1)
+            res.AddResult(toc.Item(1).TabLeader = WdTabLeader.wdTabLeaderLines)
+            res.AddResult(Not toc.Item(1).UseFields)
+            res.AddResult(toc.Item(1).UseHeadingStyles)
+            res.AddResult(toc.Item(1).UseHyperlinks)
             '目次の書式
-            res.AddResult(us_c.Format = WdTocFormat.wdTOCDistinctive)
+            res.AddResult(toc.Format = WdTocFormat.wdTOCDistinctive)
 
             ps = _Word.App.ActiveDocument.Paragraphs
             '目次　目次スタイル　文字取得

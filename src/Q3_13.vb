@@ -67,13 +67,13 @@ Public Class Q3_13
         Try
             ' If the sections' margins differ, PageSetup reports an undefined value and these
             ' checks fail.
-            Dim sec = _Word.App.ActiveDocument.Sections.PageSetup
+            Dim pageSetup = _Word.App.ActiveDocument.Sections.PageSetup
             ' 85.05pt is 3 cm at 28.35pt per cm. The values are compared exactly.
-            Result.AddResult(sec.TopMargin = 85.05F)
+            Result.AddResult(pageSetup.TopMargin = 85.05F)
             '72pt＝2.54cm
-            Result.AddResult(sec.BottomMargin = 72.0F)
-            Result.AddResult(sec.LeftMargin = 53.85F)
-            Result.AddResult(sec.RightMargin = 53.85F)
+            Result.AddResult(pageSetup.BottomMargin = 72.0F)
+            Result.AddResult(pageSetup.LeftMargin = 53.85F)
+            Result.AddResult(pageSetup.RightMargin = 53.85F)
 
         Catch Ex As Exception
             Result.AddResult(False)

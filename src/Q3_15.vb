@@ -19,7 +19,7 @@ Public Class Q3_15
             ' WordOpenXML holds the current document, including unsaved edits.
             xDoc.LoadXml(_Word.App.ActiveDocument.WordOpenXML)
 
-            Dim FlagiheikeiUmeokureishi_sutoukuShita As Boolean = False
+            Dim ellipsePictureFound As Boolean = False
             ' Only floating pictures under wp:anchor are examined; inline pictures never match.
             For Each node As Xml.XmlNode In xDoc.SelectNodes( _
                     "//w:document/w:body/w:p/w:r/w:drawing/wp:anchor/a:graphic/a:graphicData/pic:pic/pic:spPr", _
@@ -31,10 +31,10 @@ Public Class Q3_15
                 R.AddResult(Not IsNothing(node.SelectSingleNode("./a:ln/a:noFill", namespaceManager)))
                 R.AddResult(IsNothing(node.SelectSingleNode("./a:effectLst/a:softEdge", namespaceManager)))
 
-                If R.IsRight Then FlagiheikeiUmeokureishi_sutoukuShita = True
+                If R.IsRight Then ellipsePictureFound = True
             Next
 
-            Result.AddResult(FlagiheikeiUmeokureishi_sutoukuShita)
+            Result.AddResult(ellipsePictureFound)
 
         Catch Ex As Exception
             Result.AddResult(False)

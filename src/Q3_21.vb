@@ -55,11 +55,11 @@ Public Class Q3_21
             If TmpMailMerge.Fields.Count = 2 Then
                 ' Quotes are stripped so that MERGEFIELD "会員ID" and MERGEFIELD 会員ID compare
                 ' alike.
-                Dim TmpField2 As String = TmpMailMerge.Fields(1).Code.Text.Replace("""", "")    '[2]1:会員ID
-                Dim TmpField1 As String = TmpMailMerge.Fields(2).Code.Text.Replace("""", "")    '[3]2:氏名
+                Dim TmpField1 As String = TmpMailMerge.Fields(1).Code.Text.Replace("""", "")    '[2]1:会員ID
+                Dim TmpField2 As String = TmpMailMerge.Fields(2).Code.Text.Replace("""", "")    '[3]2:氏名
                 ' Either field order is accepted.
-                If CompStr(TmpField2, "MERGEFIELD 会員ID") And CompStr(TmpField1, "MERGEFIELD 氏名") Then TmpRightFields = True
-                If CompStr(TmpField2, "MERGEFIELD 氏名") And CompStr(TmpField1, "MERGEFIELD 会員ID") Then TmpRightFields = True
+                If CompStr(TmpField1, "MERGEFIELD 会員ID") And CompStr(TmpField2, "MERGEFIELD 氏名") Then TmpRightFields = True
+                If CompStr(TmpField1, "MERGEFIELD 氏名") And CompStr(TmpField2, "MERGEFIELD 会員ID") Then TmpRightFields = True
             End If
             TmpResult.AddResult(TmpRightFields)
 

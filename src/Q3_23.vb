@@ -30,21 +30,21 @@ Public Class Q3_23
             For Each TmpDrawing As XmlNode In TmpXmlDoc.SelectNodes("//w:drawing", TmpXmlNameSpace)
 
                 Dim TmpAnchor As XmlNode = TmpDrawing.SelectSingleNode("./wp:anchor", TmpXmlNameSpace)
-                Dim TmpScene3dt As XmlNode = TmpDrawing.SelectSingleNode("./wp:anchor/a:graphic/a:graphicData/wps:wsp/wps:spPr/a:scene3d", TmpXmlNameSpace)
+                Dim TmpScene3d As XmlNode = TmpDrawing.SelectSingleNode("./wp:anchor/a:graphic/a:graphicData/wps:wsp/wps:spPr/a:scene3d", TmpXmlNameSpace)
                 Dim TmpSp3d As XmlNode = TmpDrawing.SelectSingleNode("./wp:anchor/a:graphic/a:graphicData/wps:wsp/wps:spPr/a:sp3d", TmpXmlNameSpace)
                 Dim TmpText As XmlNode = TmpDrawing.SelectSingleNode("./wp:anchor/a:graphic/a:graphicData/wps:wsp/wps:txbx/w:txbxContent/w:p/w:r/w:t", TmpXmlNameSpace)
                 ' Only anchored drawings that have a 3D scene, a 3D shape and text are
                 ' considered, so inline shapes are never checked. Only the first text run is
                 ' read, so a title split across runs fails.
-                If Not IsNothing(TmpAnchor) And Not IsNothing(TmpScene3dt) And Not IsNothing(TmpSp3d) And Not IsNothing(TmpText) Then
+                If Not IsNothing(TmpAnchor) And Not IsNothing(TmpScene3d) And Not IsNothing(TmpSp3d) And Not IsNothing(TmpText) Then
 
                     Dim TmpSubResult As New clsResult
 
                     ' These are the exact extent values Word writes for this effect. Any other
                     ' values fail.
                     TmpSubResult.AddResult(Not IsNothing(TmpAnchor.SelectSingleNode("./wp:effectExtent[@l='114300'][@t='38100'][@r='133350'][@b='142875']", TmpXmlNameSpace)))
-                    TmpSubResult.AddResult(Not IsNothing(TmpScene3dt.SelectSingleNode("./a:camera[@prst='perspectiveAbove']", TmpXmlNameSpace)))
-                    TmpSubResult.AddResult(Not IsNothing(TmpScene3dt.SelectSingleNode("./a:lightRig[@rig='threePt'][@dir='t']", TmpXmlNameSpace)))
+                    TmpSubResult.AddResult(Not IsNothing(TmpScene3d.SelectSingleNode("./a:camera[@prst='perspectiveAbove']", TmpXmlNameSpace)))
+                    TmpSubResult.AddResult(Not IsNothing(TmpScene3d.SelectSingleNode("./a:lightRig[@rig='threePt'][@dir='t']", TmpXmlNameSpace)))
                     ' Widths are in EMU at 12700 per point, so 139700 / 12700 = 11 pt.
                     TmpSubResult.AddResult(Not IsNothing(TmpSp3d.SelectSingleNode("./a:bevelT[@w='139700'][@h='139700'][@prst='divot']", TmpXmlNameSpace)))    '11ポイント,11ポイント,Divot
                     TmpSubResult.AddResult(TmpText.InnerText = "12月度開講講座のお知らせ")

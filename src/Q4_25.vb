@@ -56,14 +56,14 @@ Count:=1, Name:=System.Reflection.Missing.Value)
 
         'pdfファイルの存在確認と、サイズで出力設定の検証
         Try
-            Dim regKisaiKbn As Object
-            regKisaiKbn = clsCommon.GetRegValue("Software\Microsoft\Office\14.0\Common\FixedFormat", "ViewFixedFormat")
+            Dim viewFixedFormat As Object
+            viewFixedFormat = clsCommon.GetRegValue("Software\Microsoft\Office\14.0\Common\FixedFormat", "ViewFixedFormat")
             ' A missing value counts as 1, so this step passes only when the value exists and is
             ' 0.
-            If IsNothing(regKisaiKbn) Then
-                regKisaiKbn = 1
+            If IsNothing(viewFixedFormat) Then
+                viewFixedFormat = 1
             End If
-            res.AddResult(CInt(regKisaiKbn) = 0)
+            res.AddResult(CInt(viewFixedFormat) = 0)
 
             Dim fp As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(IO.Path.Combine(StudyCurrentFolderPath, "配布用.pdf"))
             res.AddResult(fp.Exists)
