@@ -5,7 +5,7 @@ Imports Word = Microsoft.Office.Interop.Word
 Public Class Q3_11
     Inherits clsWordQuest
 
-#Region "6　マーク1"
+#Region "マーク1"
 
     ''' <summary>
     ''' Passes if any row of any table is marked as a repeating header row. The check is not limited
@@ -34,7 +34,7 @@ Public Class Q3_11
 
 #End Region
 
-#Region "6　マーク2"
+#Region "マーク2"
     Protected Overrides Function Mark2() As Boolean
 
         Dim res As New clsResult
