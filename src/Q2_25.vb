@@ -1,5 +1,4 @@
 Imports Microsoft.Office.Interop
-Imports Microsoft.Office.Interop.Office
 Imports Microsoft.Office.Interop.Word
 Imports System.Xml
 
