@@ -43,7 +43,6 @@ Public Class clsBackup
 
         Try
             Dim xmlQuestList As List(Of XmlNode)
-            Dim xmlQuestListRoot As XmlNode
 
             xmlQuestList = New List(Of XmlNode)
 
