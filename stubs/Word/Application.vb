@@ -128,10 +128,4 @@ Namespace Microsoft.Office.Interop.Word
         Inherits WordCollection(Of Window)
     End Class
 
-    Public Enum WdSaveOptions
-        wdPromptToSaveChanges = -2
-        wdSaveChanges = -1
-        wdDoNotSaveChanges = 0
-    End Enum
-
 End Namespace

@@ -136,6 +136,10 @@ Namespace Microsoft.Office.Interop.Word
         wdMixedRevisions = 2
     End Enum
 
+    Public Enum WdSaveOptions
+        wdDoNotSaveChanges = 0
+    End Enum
+
     ''' <summary>wdSectionNewPage is Word's default start of a section.</summary>
     Public Enum WdSectionStart
         wdSectionContinuous = 0
