@@ -6,10 +6,6 @@ Imports System.Windows.Forms
 Namespace AxWMPLib
 
     Public Class _WMPOCXEvents_PlayStateChangeEvent
-        Public newState As Integer
-        Public Sub New(ByVal newState As Integer)
-            Me.newState = newState
-        End Sub
     End Class
 
     Public Delegate Sub _WMPOCXEvents_PlayStateChangeEventHandler(ByVal sender As Object, ByVal e As _WMPOCXEvents_PlayStateChangeEvent)
@@ -24,7 +20,7 @@ Namespace AxWMPLib
             _Player = player
         End Sub
         Public Sub [stop]()
-            _Player.SetState(1, "停止")
+            _Player.SetState("停止")
         End Sub
     End Class
 
@@ -60,7 +56,7 @@ Namespace AxWMPLib
             Set(ByVal value As String)
                 _URL = value
                 If settings.autoStart AndAlso System.IO.File.Exists(value) Then
-                    SetState(3, "再生中")
+                    SetState("再生中")
                     _EndTimer.Start()
                 End If
             End Set
@@ -72,14 +68,14 @@ Namespace AxWMPLib
             _Status = ""
         End Sub
 
-        Friend Sub SetState(ByVal state As Integer, ByVal status As String)
+        Friend Sub SetState(ByVal status As String)
             _EndTimer.Stop()
             _Status = status
-            RaiseEvent PlayStateChange(Me, New _WMPOCXEvents_PlayStateChangeEvent(state))
+            RaiseEvent PlayStateChange(Me, New _WMPOCXEvents_PlayStateChangeEvent)
         End Sub
 
         Private Sub _EndTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _EndTimer.Tick
-            SetState(8, "完了")
+            SetState("完了")
         End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
