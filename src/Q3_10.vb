@@ -17,8 +17,8 @@ Public Class Q3_10
             tDoc = _Word.App.ActiveDocument
             headingIndex = 0
 
-            ' Finds the first paragraph matching the heading. headingIndex stays 0 when the heading is
-            ' absent.
+            ' Finds the first paragraph matching the heading. headingIndex stays 0 when the heading
+            ' is absent.
             For i = 1 To tDoc.Paragraphs.Count
                 If CompStr(tDoc.Paragraphs(i).Range.Text, "◆受信した電子メール") Then
                     headingIndex = i
@@ -26,8 +26,8 @@ Public Class Q3_10
                 End If
             Next
 
-            ' The headingIndex - 3 lookup needs an index of at least 4. A value below 32 fails without
-            ' reading those paragraphs.
+            ' The headingIndex - 3 lookup needs an index of at least 4. A value below 32 fails
+            ' without reading those paragraphs.
             If headingIndex >= 32 Then
                 '改ページの確認
                 Dim tmp() As Byte
